@@ -1,0 +1,3 @@
+Public Class almacenesSegurosBrain
+
+End Class
