@@ -55,11 +55,33 @@ Public Class localSettings
     Enum forkValue
         solvirioStd = 0
         controlParental = 1
+        general = solvirioStd
+        EN = 2
+        ETIDEntrust = 3
     End Enum
     Enum sqlModeValue
         sqlServer = 0
         sqlLite = 1
+        Remote = sqlServer
+        SQLMode_SqlServer = sqlServer
+        privateMode = sqlServer
+        Local = sqlLite
+        sqlStandalone = sqlLite
+        SQLMode_SqlCE = sqlLite
+        embedded_server_mode_only = sqlLite
+        localServer = sqlLite
+        publicMode = sqlLite
     End Enum
+
+    ' Build-time values of this edition.
+    Public Const fork As forkValue = forkValue.general
+    Public Const baseDatosUltimaVersion As Integer = 1
+    Public Const _IS_CUSTOM_INSTALL As Boolean = False
+    Public Const _CUSTOM_SERVERNAME As String = ""
+    Public Const _CUSTOM_SQLUSER As String = ""
+    Public Const _CUSTOM_SQLPASSWORD As String = ""
+    Public Const _CUSTOM_SHOWSHORTCUTS As Boolean = True
+    Public Const _CUSTOM_LOPDWARNING As Boolean = False
 #End Region
 
 #Region "propiedades"
@@ -502,6 +524,49 @@ Public Class localSettings
         End Get
         Set(value As Version)
             settings.setValue("reportsVersion", value)
+        End Set
+    End Property
+
+    ''' <summary>True on the PC that holds the database: SQLite mode, or the server named in the connection string.</summary>
+    Public Shared ReadOnly Property isServer As Boolean
+        Get
+            Return sqlMode = sqlModeValue.sqlLite OrElse pcNameInConnectionString.ToUpper = My.Computer.Name.ToUpper
+        End Get
+    End Property
+    Public Shared Property oldConnectionString As String
+        Get
+            Dim deline As String = settings.getValue("oldConnectionString")
+            If deline Is Nothing Then
+                Return ""
+            End If
+            Return Encriptar.DecryptText(deline)
+        End Get
+        Set(value As String)
+            settings.setValue("oldConnectionString", Encriptar.EncryptText(value))
+        End Set
+    End Property
+    Public Shared Property programOptions As programOptions
+        Get
+            Dim deline As programOptions = settings.getValue("programOptions")
+            If deline Is Nothing Then
+                Return New programOptions
+            End If
+            Return deline
+        End Get
+        Set(value As programOptions)
+            settings.setValue("programOptions", value)
+        End Set
+    End Property
+    Public Shared Property licenceInfo As licenceInfo
+        Get
+            Dim deline As licenceInfo = settings.getValue("licenceInfo")
+            If deline Is Nothing Then
+                Return New licenceInfo
+            End If
+            Return deline
+        End Get
+        Set(value As licenceInfo)
+            settings.setValue("licenceInfo", value)
         End Set
     End Property
 
