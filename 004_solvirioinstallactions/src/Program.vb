@@ -129,10 +129,10 @@ Module start_installactions
                     ' mode embeds the SQL user and password.
                     If solvirioSettings.localSettings.datosconexion_modoAutenticacion.ToLower.Contains("windows") Then
                         solvirioSettings.localSettings.connectionString = "Data Source=" + solvirioSettings.localSettings.datosconexion_nombreServidor + ";Trusted_Connection=yes;initial catalog=SolviRioDB"
-                        solvirioSettings.localSettings.internetConnectionString = "Data Source=" + solvirioSettings.localSettings.datosconexion_nombreServidor + ";Trusted_Connection=yes;initial catalog=SolviRioDBInternet"
+                        solvirioSettings.localSettings.internetConnectionString = "Data Source=" + solvirioSettings.localSettings.datosconexion_nombreServidor + ";Trusted_Connection=yes;initial catalog=SolviRioInternetDB"
                     Else
                         solvirioSettings.localSettings.connectionString = "Server=" + solvirioSettings.localSettings.datosconexion_nombreServidor + ";Uid=" + solvirioSettings.localSettings.datosconexion_usuarioSql + ";Pwd=" + solvirioSettings.localSettings.datosconexion_contraseñaSql + ";initial catalog=SolviRioDB"
-                        solvirioSettings.localSettings.internetConnectionString = "Server=" + solvirioSettings.localSettings.datosconexion_nombreServidor + ";Uid=" + solvirioSettings.localSettings.datosconexion_usuarioSql + ";Pwd=" + solvirioSettings.localSettings.datosconexion_contraseñaSql + ";initial catalog=SolviRioDBInternet"
+                        solvirioSettings.localSettings.internetConnectionString = "Server=" + solvirioSettings.localSettings.datosconexion_nombreServidor + ";Uid=" + solvirioSettings.localSettings.datosconexion_usuarioSql + ";Pwd=" + solvirioSettings.localSettings.datosconexion_contraseñaSql + ";initial catalog=SolviRioInternetDB"
                     End If
 
                     Shell("solvirio.exe /silent /lopdwarning=" + lopdWarn.ToString() + " /startservice=" + startService.ToString(), vbHide)
