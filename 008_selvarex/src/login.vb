@@ -11,7 +11,12 @@ Public Class login
         ' Agregue cualquier inicialización después de la llamada a InitializeComponent().
 
 
-        Me.SetForegroundWindow(Me.Handle)
+        Try
+            Me.SetForegroundWindow(Me.Handle)
+        Catch ex As Exception
+            ' user32 is not there (Mono): TopMost still brings the window to the front.
+            solvirioSettings.log.Anotacion(ex)
+        End Try
         System.Windows.Forms.Application.EnableVisualStyles()
 
         Me.loadUsers()
@@ -150,14 +155,15 @@ Public Class login
 
             accesAttempts = fenviRia.remoteSettings.accessAttempts(My.Computer.Name, Me.selectedUser.id.ToString + "-" + Me.application.id.ToString)
 
-            If accesAttempts >= MAX_INTENTOS_LOGIN Then
-
-
-                Me.brain.addPublicuserPermissionForApplication(Me.selectedUser.id, Me.application.id, DAL.DAL.applicationPermissionForUser.userDenied)
-                Me.permission = DAL.DAL.applicationPermissionForUser.userDenied
-            Else
+            If accesAttempts < MAX_INTENTOS_LOGIN Then
                 accesAttempts = accesAttempts + 1
                 fenviRia.remoteSettings.accessAttempts(My.Computer.Name, Me.selectedUser.id.ToString + "-" + Me.application.id.ToString) = accesAttempts
+            End If
+
+            ' the attempt that uses up the last try denies the application
+            If accesAttempts >= MAX_INTENTOS_LOGIN Then
+                Me.brain.addPublicuserPermissionForApplication(Me.selectedUser.id, Me.application.id, DAL.DAL.applicationPermissionForUser.userDenied)
+                Me.permission = DAL.DAL.applicationPermissionForUser.userDenied
             End If
 
             ' avisar de cuántos intentos quedan o si se ha agotado el número ya
