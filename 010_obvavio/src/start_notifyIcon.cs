@@ -96,7 +96,7 @@ namespace obvavio
 		}
 		
 		[STAThread()]
-        public static void main()
+        public static void Main()
 		{
             My.MyProject.User.InitializeWithWindowsUser();
             string currentUICultureString = fenviRia.remoteSettings.get_currentUICultureString(My.MyProject.Computer.Name);
@@ -131,7 +131,7 @@ namespace obvavio
 			    icon.ContextMenuStrip = cm;
 			    
 			    //para poder usar doubleclick, hay que usar click!!!
-			    icon.Click += new System.EventHandler(delegate(object s, EventArgs a) { icon_click(s, (MouseEventArgs)a); });
+			    icon.Click += new System.EventHandler(delegate(object s, EventArgs a) { if (a is MouseEventArgs) icon_click(s, (MouseEventArgs)a); });
 			    
 			    //doubleclick
 			    icon.DoubleClick += new EventHandler(icon_doubleclick);
@@ -194,10 +194,6 @@ namespace obvavio
 				    
 			    }
 		    }
-		    
-		    // Exit is called before Run, so the loop that follows may not keep the icon and timers
-		    // alive.
-		    System.Windows.Forms.Application.Exit();
 		    
 		    System.Windows.Forms.Application.Run();
 		}

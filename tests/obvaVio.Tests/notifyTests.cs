@@ -1,0 +1,105 @@
+using System;
+using System.Collections.Generic;
+using System.Diagnostics;
+using System.IO;
+using System.Reflection;
+using System.ServiceProcess;
+using System.Threading;
+using System.Windows.Forms;
+using obvavio;
+using obvavio.My.Resources;
+using Xunit;
+
+namespace obvaVio.Tests
+{
+    public class notifyTests
+    {
+        // A program folder whose solvirio.exe and selvaRex.exe only leave a mark when started.
+        private static string programFolder()
+        {
+            string dir = Path.Combine(Path.GetTempPath(), "obvaVio.Tests", Guid.NewGuid().ToString("N")) + "/";
+            Directory.CreateDirectory(dir);
+            foreach (string exe in new[] { "solvirio.exe", "selvaRex.exe" })
+            {
+                File.WriteAllText(dir + exe, "#!/bin/sh\ntouch \"$0.started\"\n");
+                Process.Start("chmod", "+x " + dir + exe).WaitForExit();
+            }
+            solvirioSettings.localSettings.rutaPrograma = dir;
+            return dir;
+        }
+
+        private static bool started(string file)
+        {
+            for (int i = 0; i < 50 && !File.Exists(file + ".started"); i++) Thread.Sleep(100);
+            bool result = File.Exists(file + ".started");
+            File.Delete(file + ".started");
+            return result;
+        }
+
+        [Fact]
+        public void O1_iconAndTooltipFollowServiceStatusAndFoldersBeingConfigured()
+        {
+            var icon = new NotifyIcon();
+            var n = new notify(icon);
+            var timer = new System.Windows.Forms.Timer();
+            var service = new ServiceController("CLOPD");
+
+            service.Stop();
+            n.timerTick(timer, EventArgs.Empty);
+            Assert.Equal(defaults.notify13, icon.Text);
+
+            service.Start();
+            solvirioSettings.localSettings.directoriesWhoseAuditPermissionsAreBeingModified = new List<string> { "/srv/datos" };
+            n.timerTick(timer, EventArgs.Empty);
+            Assert.Equal(defaults.notify9, icon.Text);
+            Assert.False(n.showMessageOnce);
+
+            solvirioSettings.localSettings.directoriesWhoseAuditPermissionsAreBeingModified = new List<string>();
+            n.timerTick(timer, EventArgs.Empty);
+            Assert.Equal(defaults.notify10, icon.Text);
+            Assert.Equal(Resources.solvirio_notification_ok.ToBitmap().GetPixel(8, 8), icon.Icon.ToBitmap().GetPixel(8, 8));
+            Assert.True(n.showMessageOnce);
+
+            timer.Stop();
+            service.Stop();
+        }
+
+        [Fact]
+        public void O2_startsSelvaRexWhenTheServiceIsOnAndSelvaRexIsNotRunning()
+        {
+            string dir = programFolder();
+            var n = new notify(new NotifyIcon());
+
+            fenviRia.remoteSettings.set_servicioActivo(obvavio.My.MyProject.Computer.Name, "Everyone", false);
+            n.timer2Tick(null, EventArgs.Empty);
+            Assert.False(started(dir + "selvaRex.exe"));
+
+            fenviRia.remoteSettings.set_servicioActivo(obvavio.My.MyProject.Computer.Name, "Everyone", true);
+            n.timer2Tick(null, EventArgs.Empty);
+            Assert.True(started(dir + "selvaRex.exe"));
+        }
+
+        [Fact]
+        public void O3_menuItemAndDoubleClickStartSolvirio()
+        {
+            string dir = programFolder();
+            Type start = typeof(notify).Assembly.GetType("obvavio.start_notifyIcon");
+            BindingFlags hidden = BindingFlags.Static | BindingFlags.NonPublic;
+
+            start.GetMethod("btnAbrir_click", hidden).Invoke(null, null);
+            Assert.True(started(dir + "solvirio.exe"));
+
+            start.GetMethod("icon_doubleclick", hidden).Invoke(null, new object[] { null, EventArgs.Empty });
+            Assert.True(started(dir + "solvirio.exe"));
+        }
+
+        [Fact]
+        public void O4_licenceCheckAtStartFindsNoMaintenanceAndNoValidLicence()
+        {
+            var brain = new notifyBrain();
+
+            Assert.False(brain.hasMaintenance());
+            Assert.True(brain.licenceExpired());
+        }
+    }
+}
