@@ -6,7 +6,7 @@ Imports System.Security.AccessControl
 Public Class applicationSettingsHandler
     Public ReadOnly SETTINGS_FOLDER As String
 
-    Private Sub New(ByVal folder As String)
+    Public Sub New(ByVal folder As String)
         SETTINGS_FOLDER = folder
         If Not Directory.Exists(folder) Then
             Directory.CreateDirectory(folder)
