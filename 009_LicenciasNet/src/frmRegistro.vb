@@ -13,7 +13,7 @@ Public Class frmRegistro
 
 #End Region
 
-    Private Licencias As Hashtable
+    Friend Licencias As Hashtable
     Public rutaReg As String = "CSeguridad"
 
     Public loading As New loadingIndeterminate("Contactando con el servidor")
@@ -134,7 +134,7 @@ Public Class frmRegistro
         Return My.User.IsInRole(ApplicationServices.BuiltInRole.Administrator)
     End Function
 
-    Private Sub llenarLicencias()
+    Friend Sub llenarLicencias()
         'LLENAMOS EL HASHTABLE
         Me.Licencias = New Hashtable
         Dim lic As Licencia = New Licencia("AT-SEGURIDAD Business Server 1 Usuario", "OK0720", 15, "Software\CSeguridad", "CLAVE_LICENCIA", 0, 0, 0)

@@ -1,5 +1,5 @@
 Namespace net.solvonia.licencias
-Public Class Resultset
+Public Class Licencia
     Private _Modulo As Integer
     Public Property Modulo() As Integer
         Get
@@ -27,6 +27,11 @@ Public Class Resultset
     Public Sub New(ByVal pNumber As String, ByVal pModule As Integer)
         Me._aplNumber = pNumber
         Me._Modulo = pModule
+    End Sub
+
+    ' A licence of the registration table: its name, number and module, and where its key is kept.
+    Public Sub New(ByVal nombre As String, ByVal pNumber As String, ByVal pModule As Integer, ByVal rutaRegistro As String, ByVal valorRegistro As String, ByVal a As Integer, ByVal b As Integer, ByVal c As Integer)
+        Me.New(pNumber, pModule)
     End Sub
 End Class
 End Namespace
