@@ -15,6 +15,11 @@ Partial Public MustInherit Class DAL
         databaseNotExists
         incorrectAppPassword
         otherError
+        ficheroConfiguracionNOExiste
+        noExisteBasedeDatos = databaseNotExists
+        contraseñaNoCorrecta = incorrectAppPassword
+        servidorNoAccesible = serverNotAvailable
+        usuarioNoValido = userOrPasswordIncorrect
     End Enum
 
     ''' <summary>
@@ -29,6 +34,11 @@ Partial Public MustInherit Class DAL
         granted = 0
         denied = 1
         notdefined = 2
+        hasPermission = granted
+        userDecides = granted
+        notHasPermission = denied
+        userDenied = denied
+        notDetermined = notdefined
 
     End Enum
     ''' <summary>

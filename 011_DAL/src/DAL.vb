@@ -136,7 +136,7 @@ Public MustInherit Class DAL
     ''' </remarks>
     Public Shared Function getSqlConnection() As DbConnection
 
-        Dim connectionString = localSettings.connectionString
+        Dim connectionString = solvirioSettings.localSettings.connectionString
 
         Dim connection As DbConnection = Nothing
 
@@ -152,7 +152,7 @@ Public MustInherit Class DAL
 
     Public Shared Function getOldSqlConnection() As DbConnection
 
-        Dim connectionString = localSettings.oldConnectionString
+        Dim connectionString = solvirioSettings.localSettings.oldConnectionString
 
         Dim connection As DbConnection = New SqlConnection(connectionString)
 
@@ -162,7 +162,7 @@ Public MustInherit Class DAL
 
     Public Shared Function getInternetDBSqlConnection() As DbConnection
 
-        Dim connectionString = localSettings.internetConnectionString
+        Dim connectionString = solvirioSettings.localSettings.internetConnectionString
 
         Dim connection As DbConnection = Nothing
         If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqlServer) Then
@@ -193,6 +193,24 @@ Public MustInherit Class DAL
             _connectionDelegateObject = value
         End Set
     End Property
+
+    ''' <summary>
+    ''' Compares the program password with config AdminPass on an open connection and tells the connection delegate.
+    ''' </summary>
+    ''' <returns>Whether the password is right.</returns>
+    Protected Function checkProgramPassword(ByVal connection As DbConnection, ByVal programPassword As String, ByVal sqlConnectionString As String, ByVal internetConnectionString As String) As Boolean
+        Dim adminPass As String
+        Using comando As DbCommand = connection.CreateCommand()
+            comando.CommandText = "SELECT conVal FROM config WHERE conNom='" & configValue.AdminPass.ToString() & "'"
+            adminPass = CStr(comando.ExecuteScalar())
+        End Using
+        If adminPass <> programPassword Then
+            connectionDelegateObject?.didFailConnectionIsCorrect(testConnectionResult.incorrectAppPassword, "", Me)
+            Return False
+        End If
+        connectionDelegateObject?.didFinishSuccessfullyConnectionIsCorrect(sqlConnectionString, internetConnectionString, adminPass = "5555", Me)
+        Return True
+    End Function
 
     ''' <summary>
     ''' Shrinks the database size in order to stay below 4 GB
@@ -244,14 +262,26 @@ Public MustInherit Class DAL
                 Dim pcParam = "@pc" & pcIndex.ToString()
                 addParameter(comando, pcParam, pc, SqlDbType.VarChar)
                 comando.CommandText &= "UPDATE configUsuarios SET conVal=@forbidAccess WHERE conNom='forbidAccessToSomeInternetWebsites' AND conPC=" & pcParam & "; " & vbCrLf
-                comando.CommandText &= "IF @@ROWCOUNT=0 " & vbCrLf
-                comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('forbidAccessToSomeInternetWebsites',@forbidAccess," & pcParam & ",'Everyone');" & vbCrLf & vbCrLf
+                If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) SELECT 'forbidAccessToSomeInternetWebsites',@forbidAccess," & pcParam & ",'Everyone' WHERE changes()=0;" & vbCrLf & vbCrLf
+                Else
+                    comando.CommandText &= "IF @@ROWCOUNT=0 " & vbCrLf
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('forbidAccessToSomeInternetWebsites',@forbidAccess," & pcParam & ",'Everyone');" & vbCrLf & vbCrLf
+                End If
                 comando.CommandText &= "UPDATE configUsuarios SET conVal=@forbiddenURLs WHERE conNom='forbiddenURLs' AND conPC=" & pcParam & "; " & vbCrLf
-                comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
-                comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('forbiddenURLs',@forbiddenURLs," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) SELECT 'forbiddenURLs',@forbiddenURLs," & pcParam & ",'Everyone' WHERE changes()=0;" & vbCrLf & vbCrLf
+                Else
+                    comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('forbiddenURLs',@forbiddenURLs," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                End If
                 comando.CommandText &= "UPDATE configUsuarios SET conVal=@monitorVisited WHERE conNom='monitorVisitedWebsites' AND conPC=" & pcParam & "; " & vbCrLf
-                comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
-                comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('monitorVisitedWebsites',@monitorVisited," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) SELECT 'monitorVisitedWebsites',@monitorVisited," & pcParam & ",'Everyone' WHERE changes()=0;" & vbCrLf & vbCrLf
+                Else
+                    comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('monitorVisitedWebsites',@monitorVisited," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                End If
                 pcIndex += 1
             Next
             Try
@@ -285,19 +315,35 @@ Public MustInherit Class DAL
                 Dim pcParam = "@pc" & pcIndex.ToString()
                 addParameter(comando, pcParam, pc, SqlDbType.VarChar)
                 comando.CommandText &= "UPDATE configUsuarios SET conVal=@ignoredApps WHERE conNom='ignoredApplications' AND conPC=" & pcParam & "; " & vbCrLf
-                comando.CommandText &= "IF @@ROWCOUNT=0 " & vbCrLf
-                comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('ignoredApplications',@ignoredApps," & pcParam & ",'Everyone');" & vbCrLf & vbCrLf
+                If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) SELECT 'ignoredApplications',@ignoredApps," & pcParam & ",'Everyone' WHERE changes()=0;" & vbCrLf & vbCrLf
+                Else
+                    comando.CommandText &= "IF @@ROWCOUNT=0 " & vbCrLf
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('ignoredApplications',@ignoredApps," & pcParam & ",'Everyone');" & vbCrLf & vbCrLf
+                End If
                 comando.CommandText &= "UPDATE configUsuarios SET conVal=@blackList WHERE conNom='filtersBlackList' AND conPC=" & pcParam & "; " & vbCrLf
-                comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
-                comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('filtersBlackList',@blackList," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) SELECT 'filtersBlackList',@blackList," & pcParam & ",'Everyone' WHERE changes()=0;" & vbCrLf & vbCrLf
+                Else
+                    comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('filtersBlackList',@blackList," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                End If
                 comando.CommandText &= "UPDATE configUsuarios SET conVal=@whiteList WHERE conNom='filtersWhiteList' AND conPC=" & pcParam & "; " & vbCrLf
-                comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
-                comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('filtersWhiteList',@whiteList," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) SELECT 'filtersWhiteList',@whiteList," & pcParam & ",'Everyone' WHERE changes()=0;" & vbCrLf & vbCrLf
+                Else
+                    comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('filtersWhiteList',@whiteList," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                End If
                 comando.CommandText &= "UPDATE configUsuarios SET conVal=@monitorUSB WHERE conNom='monitorUSB' AND conPC=" & pcParam & "; " & vbCrLf
-                comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
-                comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('monitorUSB',@monitorUSB," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) SELECT 'monitorUSB',@monitorUSB," & pcParam & ",'Everyone' WHERE changes()=0;" & vbCrLf & vbCrLf
+                Else
+                    comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
+                    comando.CommandText &= "INSERT INTO configUsuarios(conNom,conVal,conPC,conUsu) VALUES ('monitorUSB',@monitorUSB," & pcParam & ",'Everyone'); " & vbCrLf & vbCrLf
+                End If
                 Dim dirIndex As Integer = 0
-                For Each dir In directorios
+                For Each dir As directorio In directorios
                     Dim monitorizar As Short
                     If dir.monitorizado Then
                         monitorizar = 1
@@ -306,9 +352,13 @@ Public MustInherit Class DAL
                     End If
                     Dim dirParam = "@dir" & pcIndex.ToString() & "_" & dirIndex.ToString()
                     addParameter(comando, dirParam, dir.nombre, SqlDbType.VarChar)
-                    comando.CommandText &= "UPDATE Unidades SET uniNom=" & dirParam & ", uniEquipo=" & pcParam & ", uniMonitorizar = " & monitorizar.ToString() & ", uniEsFichero=0, uniRutaFichero='-', uniMonSupresiones=" & monitorizar.ToString() & ",uniMonModificaciones=" & monitorizar.ToString() & ",uniMonCreaciones=" & monitorizar.ToString() & ",uniMonAccesos=" & monitorizar.ToString() & ",uniIndexando=1WHERE uniNom=" & dirParam & " and uniEquipo=" & pcParam & ";" & vbCrLf
-                    comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
-                    comando.CommandText &= "INSERT INTO Unidades (uniNom, uniEquipo, uniMonitorizar,uniEsFichero,uniRutaFichero,uniMonSupresiones,uniMonModificaciones,uniMonCreaciones,uniMonAccesos,uniIndexando) VALUES (" & dirParam & ", " & pcParam & "," & monitorizar.ToString() & ",0,'-'," & monitorizar.ToString() & "," & monitorizar.ToString() & "," & monitorizar.ToString() & "," & monitorizar.ToString() & ",1);" & vbCrLf & vbCrLf
+                    comando.CommandText &= "UPDATE Unidades SET uniNom=" & dirParam & ", uniEquipo=" & pcParam & ", uniMonitorizar = " & monitorizar.ToString() & ", uniEsFichero=0, uniRutaFichero='-', uniMonSupresiones=" & monitorizar.ToString() & ",uniMonModificaciones=" & monitorizar.ToString() & ",uniMonCreaciones=" & monitorizar.ToString() & ",uniMonAccesos=" & monitorizar.ToString() & ",uniIndexando=1 WHERE uniNom=" & dirParam & " and uniEquipo=" & pcParam & ";" & vbCrLf
+                    If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                        comando.CommandText &= "INSERT INTO Unidades (uniNom, uniEquipo, uniMonitorizar,uniEsFichero,uniRutaFichero,uniMonSupresiones,uniMonModificaciones,uniMonCreaciones,uniMonAccesos,uniIndexando) SELECT " & dirParam & ", " & pcParam & "," & monitorizar.ToString() & ",0,'-'," & monitorizar.ToString() & "," & monitorizar.ToString() & "," & monitorizar.ToString() & "," & monitorizar.ToString() & ",1 WHERE changes()=0;" & vbCrLf & vbCrLf
+                    Else
+                        comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
+                        comando.CommandText &= "INSERT INTO Unidades (uniNom, uniEquipo, uniMonitorizar,uniEsFichero,uniRutaFichero,uniMonSupresiones,uniMonModificaciones,uniMonCreaciones,uniMonAccesos,uniIndexando) VALUES (" & dirParam & ", " & pcParam & "," & monitorizar.ToString() & ",0,'-'," & monitorizar.ToString() & "," & monitorizar.ToString() & "," & monitorizar.ToString() & "," & monitorizar.ToString() & ",1);" & vbCrLf & vbCrLf
+                    End If
                     dirIndex += 1
                 Next
                 pcIndex += 1
@@ -352,8 +402,13 @@ Public MustInherit Class DAL
                     Dim appParam = "@app" & pcIndex.ToString() & "_" & appIndex.ToString()
                     addParameter(comando, appParam, app.pro, SqlDbType.VarChar)
                     comando.CommandText &= "UPDATE Procesos SET proNom=" & appParam & ", proPro=" & appParam & ", proEquipo = " & pcParam & ", proRuta=" & appParam & ", proModoAutenticacion='" & modo & "', proMonitorizar='" & monitorizar & "' WHERE proNom=" & appParam & " and proEquipo=" & pcParam & vbCrLf
-                    comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
-                    comando.CommandText &= "INSERT INTO Procesos (proNom, proPro, proEquipo,proRuta,proModoAutenticacion,proMonitorizar) VALUES (" & appParam & ", " & appParam & ", " & pcParam & "," & appParam & ",'" & modo & "','" & monitorizar & "')" & vbCrLf & vbCrLf
+                    If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
+                        comando.CommandText &= ";" & vbCrLf
+                        comando.CommandText &= "INSERT INTO Procesos (proNom, proPro, proEquipo,proRuta,proModoAutenticacion,proMonitorizar) SELECT " & appParam & ", " & appParam & ", " & pcParam & "," & appParam & ",'" & modo & "','" & monitorizar & "' WHERE changes()=0;" & vbCrLf & vbCrLf
+                    Else
+                        comando.CommandText &= "IF @@ROWCOUNT=0" & vbCrLf
+                        comando.CommandText &= "INSERT INTO Procesos (proNom, proPro, proEquipo,proRuta,proModoAutenticacion,proMonitorizar) VALUES (" & appParam & ", " & appParam & ", " & pcParam & "," & appParam & ",'" & modo & "','" & monitorizar & "')" & vbCrLf & vbCrLf
+                    End If
                     appIndex += 1
                 Next
                 pcIndex += 1

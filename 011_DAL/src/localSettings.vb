@@ -1,4 +1,4 @@
-Public Class localSettings
+Friend Class localSettings
 
     Private Shared Property DATABASE_NAME = "SolviRio Reports"
 
