@@ -59,7 +59,7 @@ Public Class loginBrain
             ' keys.
             If localSettings.isServer AndAlso localSettings.sqlMode = localSettings.sqlModeValue.SQLMode_SqlServer Then
                 Dim locVersion As Integer = localSettings.baseDatosUltimaVersion
-                Dim remoteVersion As Integer = connection.getConfigValue(DAL.DAL.configValue.databaseUltimaVersion)
+                Dim remoteVersion As Integer = connection.getConfigValue(DAL.DAL.configValue.DbVersion)
 
                 If locVersion > remoteVersion Then
                     Dim serverDal As New DAL.SqlServerDAL
@@ -184,7 +184,7 @@ Public Class loginBrain
         ' Returns True when no connection string is stored. Otherwise it returns True only when
         ' adminPass equals the literal compared below.
         If localSettings.connectionString <> "" Then
-            Dim val As String = connection.getConfigValue("adminPass")
+            Dim val As String = connection.getConfigValue(DAL.DAL.configValue.AdminPass)
             Return val = "5555"
         End If
         Return True
