@@ -57,7 +57,7 @@ Public Class UACSecurity
 
             Dim p As Process = Process.Start(startInfo)
 
-        Catch ex As ComponentModel.Win32Exception
+        Catch ex As System.ComponentModel.Win32Exception
 
             ' Declining the elevation prompt raises Win32Exception, and this instance keeps
             ' running.
@@ -90,7 +90,7 @@ Public Class UACSecurity
 
             Dim p As Process = Process.Start(startInfo)
 
-        Catch ex As ComponentModel.Win32Exception
+        Catch ex As System.ComponentModel.Win32Exception
 
             Return
 

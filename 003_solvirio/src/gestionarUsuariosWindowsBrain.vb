@@ -80,7 +80,7 @@ Public Class gestionarUsuariosWindowsBrain
             If isAdmin = True Then
                 Dim newUserLocal As New windowsUser
                 newUserLocal.properties = usuarioPrincipal
-                newUserLocal.setIsAdmin(context, isAdmin)
+                newUserLocal(If(context = ContextType.Domain, solvirio.context.domain, solvirio.context.local)) = isAdmin
             End If
         End If
 

@@ -84,4 +84,13 @@ Partial Public Class informes
 
         InitializeComponent()
     End Sub
+    ' The alert callbacks; the reports issue gives _alertOldDatabase its job.
+    Public Sub didAccept(ByVal textBoxes As List(Of TextBox), ByVal sender As alertViewForm) Implements alertViewForm.alertViewFormDelegate.didAccept
+        sender.Close()
+    End Sub
+
+    Public Sub didCancel(ByVal sender As alertViewForm) Implements alertViewForm.alertViewFormDelegate.didCancel
+        sender.Close()
+    End Sub
+
 End Class

@@ -149,7 +149,7 @@ Partial Public Class main
             cbEquipos.SelectedItem = My.Computer.Name
         End If
     End Sub
-    Private Sub cbEquipos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbEquipos_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbEquipos.SelectedIndexChanged
         selectedPCName = CStr(cbEquipos.SelectedItem)
         resetInterfaceWithNewPCName()
     End Sub
@@ -551,7 +551,7 @@ Partial Public Class main
 
     ' This timer is set to detect service status modifications produced by something but not the interface.
     ' This can be, for example, a trusted user stopping the service it by hand, and we have to update the interface
-    Private Sub TimerCheckCLOPD_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerCheckCLOPD_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerCheckCLOPD.Tick
         ' If we are updating the service with the interface it is insignificant,
         ' so we only check the state when there is no update running
         If Not serviceIsUpdating Then

@@ -224,33 +224,33 @@ Partial Public Class oldInformes
                 End If
             Case 2
                 If sortAscending Then
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.EquipoAcc
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.EquipoAccedido
                 Else
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.EquipoAcc Descending
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.EquipoAccedido Descending
                 End If
             Case 3
                 If sortAscending Then
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Proceso
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.ProgramaUsado
                 Else
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Proceso Descending
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.ProgramaUsado Descending
                 End If
             Case 4
                 If sortAscending Then
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Tipo
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.TipoAcceso
                 Else
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Tipo Descending
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.TipoAcceso Descending
                 End If
             Case 5
                 If sortAscending Then
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Nombre
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.NombreFichero
                 Else
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Nombre Descending
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.NombreFichero Descending
                 End If
             Case 6
                 If sortAscending Then
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Fecha
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.FechaAcceso
                 Else
-                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.Fecha Descending
+                    ficherosOrdenados = From fileReportRow In fileReportRows Order By fileReportRow.FechaAcceso Descending
                 End If
         End Select
 
@@ -270,45 +270,45 @@ Partial Public Class oldInformes
         Select Case e.Column
             Case 0
                 If sortAscending Then
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Usuario
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._usuario
                 Else
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Usuario Descending
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._usuario Descending
                 End If
             Case 1
                 If sortAscending Then
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Equipo
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._equipo
                 Else
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Equipo Descending
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._equipo Descending
                 End If
             Case 2
                 If sortAscending Then
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Pagina
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._url
                 Else
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Pagina Descending
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._url Descending
                 End If
             Case 3
                 If sortAscending Then
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Host
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._host
                 Else
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Host Descending
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._host Descending
                 End If
             Case 4
                 If sortAscending Then
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Referer
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._referer
                 Else
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Referer Descending
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._referer Descending
                 End If
             Case 5
                 If sortAscending Then
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Ip
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._ip
                 Else
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Ip Descending
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._ip Descending
                 End If
             Case 6
                 If sortAscending Then
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Fecha
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._hora
                 Else
-                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct.Fecha Descending
+                    internetOrdenado = From urlStruct In internetReportRows Order By urlStruct._hora Descending
                 End If
         End Select
 
@@ -334,9 +334,9 @@ Partial Public Class oldInformes
                 End If
             Case 1
                 If sortAscending Then
-                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.NombreFichero
+                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.Fichero
                 Else
-                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.NombreFichero Descending
+                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.Fichero Descending
                 End If
             Case 2
                 If sortAscending Then
@@ -346,9 +346,9 @@ Partial Public Class oldInformes
                 End If
             Case 3
                 If sortAscending Then
-                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.Fecha
+                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.FecIni
                 Else
-                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.Fecha Descending
+                    encryptionOrdenado = From encryptionReportRow In encryptionReportRows Order By encryptionReportRow.FecIni Descending
                 End If
         End Select
 

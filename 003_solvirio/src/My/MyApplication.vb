@@ -174,7 +174,7 @@ Partial Friend Class MyApplication
             End If
 
             Dim preferencias As New preferenciasBrain 'CREAR OBJETO DONDE ESTAN LAS PREFERENCIAS DEL CLIENTE LEÍDAS DESDE REGISTRO
-            Dim lprefereneces As programOptions = preferencias.getPreferences
+            Dim lprefereneces As solvirioSettings.programOptions = preferencias.getPreferences
             lprefereneces.mostrarAvisoLOPD = (argument2.ToLower = "true")
             preferencias.updateLocalPreferencesOnly(preferencias.getPreferences) 'ACTUALIZAR REGISTRO (PERO NO LA BASE DE DATOS PORQUE NO SE SABE AÚN SI HAY CONEXION, Y SE CORRE EL RIESGO DE QUE SOBREESCRIBA LO QUE HAY ACTUALMENTE)
 
@@ -242,7 +242,7 @@ Partial Friend Class MyApplication
         ' This keeps the application running after an unhandled exception. The exception is only
         ' logged.
         e.ExitApplication = False
-        log.Anotacion(e.Exception)
+        solvirioSettings.log.Anotacion(e.Exception)
     End Sub
 
     Private Sub installSegExtensionIfNotInstalled()
