@@ -92,6 +92,8 @@ namespace obvavio
 			timer = new System.Windows.Forms.Timer();
 			timer2 = new System.Windows.Forms.Timer();
 			icon = new System.Windows.Forms.NotifyIcon();
+			// Mono starts a NotifyIcon with no text (null) where .NET starts with ""; the ticks test the text.
+			icon.Text = "";
 			timerSingleClickOnIcon = new System.Windows.Forms.Timer();
 		}
 		

@@ -12,7 +12,21 @@ using Xunit;
 
 namespace obvaVio.Tests
 {
-    public class notifyTests
+    /// <summary>
+    /// The SQLite database in the settings folder that the shared settings read, as after a login.
+    /// </summary>
+    public class baseDeDatosSQLite
+    {
+        public baseDeDatosSQLite()
+        {
+            File.Delete(solvirioSettings.localSettings.sqlLiteDatabasePath);
+            File.Delete(solvirioSettings.localSettings.sqlLiteInternetDatabasePath);
+            Assert.True(new DAL.sqlLiteDAL().createDatabase("", "", "clave", true));
+            solvirioSettings.localSettings.connectionString = "Data Source=" + solvirioSettings.localSettings.sqlLiteDatabasePath;
+        }
+    }
+
+    public class notifyTests : IClassFixture<baseDeDatosSQLite>
     {
         // A program folder whose solvirio.exe and selvaRex.exe only leave a mark when started.
         private static string programFolder()
@@ -39,7 +53,7 @@ namespace obvaVio.Tests
         [Fact]
         public void O1_iconAndTooltipFollowServiceStatusAndFoldersBeingConfigured()
         {
-            var icon = new NotifyIcon();
+            NotifyIcon icon = start_notifyIcon.icon;
             var n = new notify(icon);
             var timer = new System.Windows.Forms.Timer();
             var service = new ServiceController("CLOPD");
@@ -62,6 +76,7 @@ namespace obvaVio.Tests
 
             timer.Stop();
             service.Stop();
+            icon.Visible = false;
         }
 
         [Fact]
@@ -83,7 +98,7 @@ namespace obvaVio.Tests
         public void O3_menuItemAndDoubleClickStartSolvirio()
         {
             string dir = programFolder();
-            Type start = typeof(notify).Assembly.GetType("obvavio.start_notifyIcon");
+            Type start = typeof(start_notifyIcon);
             BindingFlags hidden = BindingFlags.Static | BindingFlags.NonPublic;
 
             start.GetMethod("btnAbrir_click", hidden).Invoke(null, null);
@@ -94,12 +109,23 @@ namespace obvaVio.Tests
         }
 
         [Fact]
-        public void O4_licenceCheckAtStartFindsNoMaintenanceAndNoValidLicence()
+        public void O4_licenceCheckAtStartCountsAFailureWhenTheMaintenanceServerRefuses()
         {
-            var brain = new notifyBrain();
-
-            Assert.False(brain.hasMaintenance());
-            Assert.True(brain.licenceExpired());
+            string folder = Path.GetDirectoryName(typeof(notify).Assembly.Location) + "/";
+            Process server = Process.Start("mono", "\"" + folder + "licenceMaintenanceServer.exe\"");
+            solvirioSettings.localSettings.numberOfFailedLicenceChecks = 0;
+            Process obvaVio = Process.Start("mono", "\"" + typeof(notify).Assembly.Location + "\"");
+            try
+            {
+                for (int i = 0; i < 150 && solvirioSettings.localSettings.numberOfFailedLicenceChecks == 0; i++) Thread.Sleep(100);
+                Assert.Equal(1, solvirioSettings.localSettings.numberOfFailedLicenceChecks);
+                Assert.False(obvaVio.HasExited);
+            }
+            finally
+            {
+                obvaVio.Kill();
+                server.Kill();
+            }
         }
     }
 }
