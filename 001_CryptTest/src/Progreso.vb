@@ -88,7 +88,7 @@ Public Class Progreso
         destinationFolder = destinationFolderPath
         ' Later code builds paths by plain concatenation, so the folder must end in a separator.
         ' For example, "C:\out" becomes "C:\out\" and the output is "C:\out\doc".
-        If Not destinationFolder.EndsWith("\") Then destinationFolder &= "\"
+        If Not destinationFolder.EndsWith(Path.DirectorySeparatorChar) Then destinationFolder &= Path.DirectorySeparatorChar
         If action = cryptoAction.encrypt Then
             actionVerb = My.Resources.defaults.progress_encrypted & " "
             Me.Text = My.Resources.defaults.progress_encrypting
@@ -185,9 +185,9 @@ Public Class Progreso
 
             ' The total bar's Maximum must be set before any completion raises
             ' pgbProgressTotal.Value above it.
-            Dim setProgressTotalMaximum As New setProgressTotalMaximumCallBack(AddressOf setProgressTotalMaximum)
+            Dim setProgressTotalMaximumCall As New setProgressTotalMaximumCallBack(AddressOf setProgressTotalMaximum)
             Try
-                Me.Invoke(setProgressTotalMaximum)
+                Me.Invoke(setProgressTotalMaximumCall)
             Catch ex As Exception
             End Try
 
@@ -222,7 +222,7 @@ Public Class Progreso
                     ' Normally the output goes beside the source. After a run, it goes to
                     ' destinationFolder, which is the folder of the original .cryx.
                     If Not isEncryptingAfterRun Then
-                        encFolderName = currentFile.Substring(0, currentFile.LastIndexOf("\") + 1)
+                        encFolderName = currentFile.Substring(0, currentFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                     End If
                     Dim encryptedFile As String = encFolderName & encFileName
                     If File.Exists(encryptedFile) And Not isEncryptingAfterRun Then
@@ -288,8 +288,8 @@ Public Class Progreso
             ElseIf File.Exists(pathToEncryptOrDecrypt) Then
                 filesToProcess.Add(pathToEncryptOrDecrypt)
             End If
-            Dim setProgressTotalMaximum As New setProgressTotalMaximumCallBack(AddressOf setProgressTotalMaximum)
-            Me.Invoke(setProgressTotalMaximum)
+            Dim setProgressTotalMaximumCall As New setProgressTotalMaximumCallBack(AddressOf setProgressTotalMaximum)
+            Me.Invoke(setProgressTotalMaximumCall)
             If filesToProcess.Count = 0 Then
                 'if we have no files, then end the App. There is no need to have this running.
                 Try
@@ -312,7 +312,7 @@ Public Class Progreso
                     ElseIf currentFile.EndsWith(".cryx.htm") Then
                         decFileName = fileName.Substring(0, fileName.LastIndexOf(".cryx.htm"))
                     End If
-                    Dim decFolderName As String = currentFile.Substring(0, currentFile.LastIndexOf("\") + 1)
+                    Dim decFolderName As String = currentFile.Substring(0, currentFile.LastIndexOf(Path.DirectorySeparatorChar) + 1)
                     Dim decryptedFile As String = decFolderName & decFileName
 
                     encrypter.DecryptFile(currentFile, decryptedFile, password)
@@ -361,8 +361,8 @@ Public Class Progreso
     Private Sub StartRun()
         If InvokeRequired Then
             If File.Exists(pathToEncryptOrDecrypt) Then filesToProcess.Add(pathToEncryptOrDecrypt)
-            Dim setProgressTotalMaximum As New setProgressTotalMaximumCallBack(AddressOf setProgressTotalMaximum)
-            Me.Invoke(setProgressTotalMaximum)
+            Dim setProgressTotalMaximumCall As New setProgressTotalMaximumCallBack(AddressOf setProgressTotalMaximum)
+            Me.Invoke(setProgressTotalMaximumCall)
             For Each currentFile In filesToProcess
                 Try
                     Dim fileName As String = New FileInfo(currentFile).Name
@@ -474,7 +474,7 @@ Public Class Progreso
     ''' </summary>
     Private Sub finEjecucion(rutaFicheroEjecutado As String) Handles _runner.FinEjecucion
         'get the destination folder but keep it lean
-        Dim ptfolder As String = pathToEncryptOrDecrypt.Substring(0, pathToEncryptOrDecrypt.LastIndexOf("\"))
+        Dim ptfolder As String = pathToEncryptOrDecrypt.Substring(0, pathToEncryptOrDecrypt.LastIndexOf(Path.DirectorySeparatorChar))
 
         'prepare a new encrypter to encrypt back the file
         Dim fileEncrypter As New Progreso(cryptoAction.encrypt, rutaFicheroEjecutado, password,

@@ -48,7 +48,7 @@ Public Class cifrarYEnviar
                 If IO.File.Exists(Me.pathToEncrypt) Then
                     ' Folder of the file, everything before the last backslash, e.g.
                     ' "C:\docs\a.pdf" gives "C:\docs"; the attachment path is built from it.
-                    path = Me.pathToEncrypt.Substring(0, Me.pathToEncrypt.LastIndexOf("\"))
+                    path = Me.pathToEncrypt.Substring(0, Me.pathToEncrypt.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 Else
                     Application.Exit()
                 End If
@@ -73,7 +73,7 @@ Public Class cifrarYEnviar
                     cryxFileName = fileInfo.Name.Replace(fileInfo.Extension, "") & ".cryx"
                     tosend = My.Resources.defaults.Mail_4 & vbNewLine & cryxFileName & vbNewLine & vbNewLine & My.Resources.defaults.Mail_5
                 End If
-                Dim filePath As String = path & "\" & cryxFileName
+                Dim filePath As String = path & IO.Path.DirectorySeparatorChar & cryxFileName
                 Dim SnewMAPI As New SendFileTo.MAPI
                 Try
                     SnewMAPI.AddAttachment(filePath)

@@ -72,8 +72,8 @@ Public Class pedirPwdCifrado
 
                         ' This changes pathToEncrypt itself, and the path with the trailing
                         ' backslash is what finfo and Progreso receive below.
-                        If Not Me.pathToEncrypt.EndsWith("\") Then
-                            Me.pathToEncrypt = Me.pathToEncrypt + "\"
+                        If Not Me.pathToEncrypt.EndsWith(Path.DirectorySeparatorChar) Then
+                            Me.pathToEncrypt = Me.pathToEncrypt + Path.DirectorySeparatorChar
                         End If
                         etEncryptIconPath = Me.pathToEncrypt & "etencrypt-icon.ico"
                         ' An existing icon or Desktop.ini is left as it is and never overwritten.
@@ -118,7 +118,7 @@ Public Class pedirPwdCifrado
                     End If
                 ElseIf File.Exists(pathToEncrypt) = True Then           'Cifrando un fichero
                     'Directorio padre (resultado)
-                    parentDir = pathToEncrypt.Substring(0, pathToEncrypt.LastIndexOf("\"))
+                    parentDir = pathToEncrypt.Substring(0, pathToEncrypt.LastIndexOf(Path.DirectorySeparatorChar))
                 End If
 
                 Dim finfo As New FileInfo(Me.pathToEncrypt)

@@ -57,8 +57,8 @@ Public Class pedirPwdDescifrado
                         'Eliminar icono e ini
                         Try
                             ' The path with the trailing backslash is what Progreso receives.
-                            If Not Me.pathToDecrypt.EndsWith("\") Then
-                                Me.pathToDecrypt = Me.pathToDecrypt + "\"
+                            If Not Me.pathToDecrypt.EndsWith(Path.DirectorySeparatorChar) Then
+                                Me.pathToDecrypt = Me.pathToDecrypt + Path.DirectorySeparatorChar
                             End If
                             If File.Exists(Me.pathToDecrypt & "etencrypt-icon.ico") Then
                                 File.Delete(Me.pathToDecrypt & "etencrypt-icon.ico")
@@ -76,7 +76,7 @@ Public Class pedirPwdDescifrado
 
             ElseIf File.Exists(Me.pathToDecrypt) = True Then        'Descifrando fichero
                 'Directorio padre (resultado)
-                parentDir = Me.pathToDecrypt.Substring(0, Me.pathToDecrypt.LastIndexOf("\"))
+                parentDir = Me.pathToDecrypt.Substring(0, Me.pathToDecrypt.LastIndexOf(Path.DirectorySeparatorChar))
             End If
 
             ' The fifth argument is the slot the encrypt dialog fills with deleteOriginal. Here it

@@ -266,6 +266,11 @@ Namespace cryptoLib
 
             Dim extensionFile As String
             Dim extensionOriginalFile As String
+#If USB_EDITION Then
+            Dim cifradoAntiguo As Boolean = False
+#Else
+            Dim cifradoAntiguo As Boolean = etencryptSettings.localSettings.cifradoAntiguo
+#End If
 
             If inFile.Contains(".") Then
                 extensionFile = inFile.Substring(inFile.LastIndexOf(".") + 1)
@@ -279,7 +284,7 @@ Namespace cryptoLib
             Dim streamOut As FileStream
 
             Try
-                If etencryptSettings.localSettings.cifradoAntiguo Then
+                If cifradoAntiguo Then
                     extensionOriginalFile = outFile.Replace(".cryx", "")
                     outFile = extensionOriginalFile & "." & extensionFile.Trim & ".cryx"
                 End If
@@ -312,7 +317,7 @@ Namespace cryptoLib
             provider.Key = byteKey
             provider.GenerateIV()
 
-            If etencryptSettings.localSettings.cifradoAntiguo Then
+            If cifradoAntiguo Then
                 msPass = HashStringToBase64String( _
                         Convert.ToBase64String(byteHash) & _
                         Convert.ToBase64String(provider.IV)).PadRight(127)
@@ -338,7 +343,7 @@ Namespace cryptoLib
             ElseIf TypeOf provider Is System.Security.Cryptography.TripleDESCryptoServiceProvider Then
                 msPass &= "03"
             ElseIf TypeOf provider Is System.Security.Cryptography.RijndaelManaged Then
-                If etencryptSettings.localSettings.cifradoAntiguo Then
+                If cifradoAntiguo Then
                     msPass &= "05"
                 Else
                     msPass &= "06"
@@ -392,6 +397,7 @@ Namespace cryptoLib
 
             eventArgs.Dispose()
 
+#If Not USB_EDITION Then
             If etencryptSettings.localSettings.programMode = etencryptSettings.localSettings.etencryptSoftwareMode.None Then
                 'actualizamos el conteo en la base de datos
                 Dim dalEncrypt As DAL.DAL = DAL.DAL.defaultConnection
@@ -407,23 +413,24 @@ Namespace cryptoLib
 
                 End Try
             End If
+#End If
         End Sub
 
-        Public Sub DecryptFile( _
+        Public Function DecryptFile( _
         ByVal inFile As String, _
         ByVal outFile As String, _
         ByVal password As String _
-        )
-            DecryptFile(inFile, outFile, password, 0)
-        End Sub
+        ) As String
+            Return DecryptFile(inFile, outFile, password, 0)
+        End Function
 
 
-        Public Sub DecryptFile( _
+        Public Function DecryptFile( _
         ByVal inFile As String, _
         ByVal outFile As String, _
         ByVal password As String, _
         ByVal bufferSize As Integer _
-        )
+        ) As String
 
             If inFile.EndsWith(".html") Or inFile.EndsWith(".htm") Then
                 Dim htmlContent As String
@@ -604,7 +611,7 @@ Namespace cryptoLib
                     Dim noExt = outFile
                     Dim ext As String
 
-                    ext = outFile.Substring(outFile.LastIndexOf("\"))
+                    ext = Path.GetFileName(outFile)
 
                     If ext.Contains(".") Then
                         noExt = outFile.Substring(0, outFile.LastIndexOf("."))
@@ -628,6 +635,7 @@ Namespace cryptoLib
 
             eventArgs.Dispose()
 
+#If Not USB_EDITION Then
             If etencryptSettings.localSettings.programMode = etencryptSettings.localSettings.etencryptSoftwareMode.None Then
                 'actualizamos el conteo en la base de datos
                 Dim dalEncrypt As DAL.DAL = DAL.DAL.defaultConnection
@@ -641,8 +649,10 @@ Namespace cryptoLib
 
                 End Try
             End If
+#End If
 
-        End Sub
+            Return origExt
+        End Function
 
 
 #End Region
@@ -1108,6 +1118,7 @@ Namespace cryptoLib
 
                 Dim cifNota As String = "xxx"
 
+#If Not USB_EDITION Then
                 Try
                     Dim li As fenviRia.licenceInfoInDB = fenviRia.remoteSettings.licenceInfo
 
@@ -1122,10 +1133,11 @@ Namespace cryptoLib
                 Catch ex As Exception
 
                 End Try
+#End If
 
                 'CONTENIDO HTML
                 Dim dirIconos As String = "http://portal.example/cssimg/"
-                Dim nombreFic As String = origen.Substring(origen.LastIndexOf("\") + 1)
+                Dim nombreFic As String = Path.GetFileName(origen)
                 Dim cadenaHTML As String
                 Dim cadenaImg As String
                 Dim fileNameClean = nombreFic.Replace(".cryx", extensionWithDot)
@@ -1369,7 +1381,9 @@ Namespace cryptoLib
 
                 System.Windows.Forms.MessageBox.Show(ex.Message)
 
+#If Not USB_EDITION Then
                 etencryptSettings.log.Anotacion(ex)
+#End If
             End Try
 
         End Sub
@@ -1500,5 +1514,17 @@ Namespace cryptoLib
 
 #End Region
 
+    End Class
+
+    ''' <summary>Opens a file for OverwriteFile, which fills it with random bytes before deleting it.</summary>
+    Public Class Files
+        Implements IDisposable
+
+        Public Function OpenFileForSecureOverwrite(ByVal file As String) As FileStream
+            Return New FileStream(file, FileMode.Open, FileAccess.Write, FileShare.None)
+        End Function
+
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 End Namespace

@@ -1,0 +1,25 @@
+Imports System.Threading
+
+''' <summary>
+''' Opens a file with the program associated with it and, when that program ends, raises FinEjecucion
+''' on the thread that called Run (the UI thread, whose handler shows a new form).
+''' </summary>
+Public Class Ejecutar
+    Public Event FinEjecucion(ByVal ruta As String)
+
+    Public Sub Run(ByVal ruta As String)
+        Dim contexto = If(SynchronizationContext.Current, New SynchronizationContext())
+        Dim espera As New Thread(Sub()
+                                     Try
+                                         Using programa = Process.Start(New ProcessStartInfo(ruta) With {.UseShellExecute = True})
+                                             If programa IsNot Nothing Then programa.WaitForExit()
+                                         End Using
+                                     Catch ex As Exception
+                                         etencryptSettings.log.Anotacion(ex)
+                                     End Try
+                                     contexto.Post(Sub(estado) RaiseEvent FinEjecucion(ruta), Nothing)
+                                 End Sub)
+        espera.IsBackground = True
+        espera.Start()
+    End Sub
+End Class
