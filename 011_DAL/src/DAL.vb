@@ -1636,17 +1636,20 @@ Public MustInherit Class DAL
                 comando.CommandText &= "SELECT COUNT(*) FROM encriptaciones "
                 comando.CommandText &= "WHERE AccFecIni >= '" & formatDateToYyMmDdString(fromDate) & "' AND AccFecIni <= '" & formatDateToYyMmDdString(toDate.AddDays(1)) & "' UNION ALL "
             End If
-            comando.CommandText = comando.CommandText.Substring(0, comando.CommandText.LastIndexOf(" UNION ALL "))
-            Try
-                Dim reader = comando.ExecuteReader()
-                total = 0
-                While reader.Read()
-                    total = total + reader(0)
-                End While
-            Catch ex As Exception
-                log.Anotacion(ex)
-                Return 0
-            End Try
+            If comando.CommandText <> "" Then
+                comando.CommandText = comando.CommandText.Substring(0, comando.CommandText.LastIndexOf(" UNION ALL "))
+                Try
+                    Dim reader = comando.ExecuteReader()
+                    total = 0
+                    While reader.Read()
+                        total = total + reader(0)
+                    End While
+                    reader.Close()
+                Catch ex As Exception
+                    log.Anotacion(ex)
+                    Return 0
+                End Try
+            End If
         End Using
         If includeInternet Then
             total += getInternetRowCount(fromDate, toDate)
@@ -1665,6 +1668,7 @@ Public MustInherit Class DAL
                 While reader.Read()
                     total = total + reader(0)
                 End While
+                reader.Close()
                 Return total
             Catch ex As Exception
                 log.Anotacion(ex)
