@@ -67,7 +67,8 @@ Public Class serializer
 
         ''' <summary>
         ''' Allowed types are primitives, enums, String, Decimal, Date, TimeSpan, Guid, arrays and
-        ''' List or Nullable of allowed types, and any type from this library's or DAL's assembly.
+        ''' List or Nullable of allowed types, Version and OperatingSystem, and any type from this library's,
+        ''' DAL's or solvirioSettings' assembly.
         ''' </summary>
         Private Shared Function tipoPermitido(ByVal tipo As Type) As Boolean
             If tipo.IsArray Then
@@ -91,10 +92,12 @@ Public Class serializer
                 Return True
             End If
             If tipo Is GetType(String) OrElse tipo Is GetType(Decimal) OrElse tipo Is GetType(Date) _
-                OrElse tipo Is GetType(TimeSpan) OrElse tipo Is GetType(Guid) Then
+                OrElse tipo Is GetType(TimeSpan) OrElse tipo Is GetType(Guid) _
+                OrElse tipo Is GetType(Version) OrElse tipo Is GetType(OperatingSystem) Then
                 Return True
             End If
-            Return tipo.Assembly Is GetType(serializer).Assembly OrElse tipo.Assembly Is GetType(DAL.aplicacion).Assembly
+            Return tipo.Assembly Is GetType(serializer).Assembly OrElse tipo.Assembly Is GetType(DAL.aplicacion).Assembly _
+                OrElse tipo.Assembly Is GetType(solvirioSettings.localSettings).Assembly
         End Function
     End Class
 
@@ -237,7 +240,7 @@ Namespace My
         <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
          Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.Configuration.SpecialSettingAttribute(Global.System.Configuration.SpecialSetting.WebServiceUrl),  _
-         Global.System.Configuration.DefaultSettingValueAttribute("http://licencias.example/servicio/wsservicio.aspx")>  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8731/servicio/wsservicio.aspx")>  _
         Public ReadOnly Property fenviRia_licenceMaintenance_wsFenleVex() As String
             Get
                 Return CType(Me("fenviRia_licenceMaintenance_wsFenleVex"),String)

@@ -130,7 +130,7 @@ Public Class remoteSettings
     ''' </summary>
     Public Shared Property monitorInternet(equipo As String, Optional ByVal usuario As String = "Everyone") As Boolean
         Get
-            Dim result = CBool(settings.getValue(userConfigValue.monitorInternet, equipo, usuario))
+            Dim result = CBool(settings.getValue(userConfigValue.monitorVisitedWebsites, equipo, usuario))
             If Not result Then
                 result = False
             End If
@@ -138,7 +138,7 @@ Public Class remoteSettings
             Return result
         End Get
         Set(ByVal value As Boolean)
-            settings.setValue(userConfigValue.monitorInternet, value, equipo, usuario)
+            settings.setValue(userConfigValue.monitorVisitedWebsites, value, equipo, usuario)
         End Set
     End Property
 
@@ -221,7 +221,7 @@ Public Class remoteSettings
             ' The computer list is global and is always read with "Everyone" for both keys. It
             ' is sorted in place with the default string comparer, which follows the current
             ' culture.
-            Dim result As List(Of String) = settings.getValue(userConfigValue.listOfComputers, "Everyone", "Everyone")
+            Dim result As List(Of String) = settings.getValue(userConfigValue.listOfPCs, "Everyone", "Everyone")
             If result IsNot Nothing Then
                 result.Sort()
             End If
@@ -232,7 +232,7 @@ Public Class remoteSettings
         End Get
         Set(ByVal value As List(Of String))
             ' Order is not enforced on write. Only the getter sorts.
-            settings.setValue(userConfigValue.listOfComputers, value, "Everyone", "Everyone")
+            settings.setValue(userConfigValue.listOfPCs, value, "Everyone", "Everyone")
         End Set
     End Property
 
@@ -243,14 +243,14 @@ Public Class remoteSettings
         Get
             ' Unlike listOfComputers, this list and the user lists are returned in stored
             ' order.
-            Dim result As List(Of String) = settings.getValue(userConfigValue.listOfIgnoredComputers, "Everyone", "Everyone")
+            Dim result As List(Of String) = settings.getValue(userConfigValue.listOfIgnoredPCs, "Everyone", "Everyone")
             If result Is Nothing Then
                 Return New List(Of String)
             End If
             Return result
         End Get
         Set(ByVal value As List(Of String))
-            settings.setValue(userConfigValue.listOfIgnoredComputers, value, "Everyone", "Everyone")
+            settings.setValue(userConfigValue.listOfIgnoredPCs, value, "Everyone", "Everyone")
         End Set
     End Property
 
@@ -295,14 +295,14 @@ Public Class remoteSettings
         Get
             ' When nothing is stored, a default programOptions is returned but not saved.
             ' Assign it back to persist it.
-            Dim result As programOptions = settings.getValue(userConfigValue.programOptions, "Everyone", "Everyone")
+            Dim result As programOptions = settings.getValue(userConfigValue.programOptionsShared, "Everyone", "Everyone")
             If result Is Nothing Then
                 result = New programOptions
             End If
             Return result
         End Get
         Set(ByVal value As programOptions)
-            settings.setValue(userConfigValue.programOptions, value, "Everyone", "Everyone")
+            settings.setValue(userConfigValue.programOptionsShared, value, "Everyone", "Everyone")
         End Set
     End Property
 
@@ -319,7 +319,7 @@ Public Class remoteSettings
                 'Si no hay nada guardado en la base de datos de configuraciones seguras
                 'Cargamos los datos de licencia que hallamos metido por uno de los mantenimientos
                 'Que nos lo envia el servicio de mantenimientos del licenciamiento que esta instalado en el servidor.
-                result = New licenceInfoInDB(localSettings.licenceInfo)
+                result = New licenceInfoInDB(solvirioSettings.localSettings.licenceInfo)
             End If
             ' This never returns Nothing, so isWELDETIX can read cif without a null check.
             Return result
@@ -336,7 +336,7 @@ Public Class remoteSettings
         Get
             ' This is per computer only. The user key is always "Everyone", so there is no
             ' per-user variant of this list.
-            Dim result As List(Of String) = settings.getValue(userConfigValue.listOfForbiddenURLs, equipo, "Everyone")
+            Dim result As List(Of String) = settings.getValue(userConfigValue.forbiddenURLs, equipo, "Everyone")
             If result Is Nothing Then
                 Return New List(Of String)
             End If
@@ -344,7 +344,7 @@ Public Class remoteSettings
             Return result
         End Get
         Set(ByVal value As List(Of String))
-            settings.setValue(userConfigValue.listOfForbiddenURLs, value, equipo, "Everyone")
+            settings.setValue(userConfigValue.forbiddenURLs, value, equipo, "Everyone")
         End Set
     End Property
 
@@ -407,11 +407,11 @@ Public Class remoteSettings
         Get
             ' Unlike the other object settings, this returns Nothing when no report has been
             ' saved for the computer, so callers must check for it.
-            Dim result As DAL.reportInfoObject = settings.getValue(userConfigValue.reportObject, equipo, "Everyone")
+            Dim result As DAL.reportInfoObject = settings.getValue(userConfigValue.report, equipo, "Everyone")
             Return result
         End Get
         Set(ByVal value As DAL.reportInfoObject)
-            settings.setValue(userConfigValue.reportObject, value, equipo, "Everyone")
+            settings.setValue(userConfigValue.report, value, equipo, "Everyone")
         End Set
     End Property
 
@@ -421,14 +421,14 @@ Public Class remoteSettings
     Public Shared Property sendReportByMailConfig As sendMailReportConfig
         Get
             ' The default configuration returned when nothing is stored is not persisted.
-            Dim result As sendMailReportConfig = settings.getValue(userConfigValue.sendReportByMail, "Everyone", "Everyone")
+            Dim result As sendMailReportConfig = settings.getValue(userConfigValue.sendReportByMailConfig, "Everyone", "Everyone")
             If result Is Nothing Then
                 result = New sendMailReportConfig
             End If
             Return result
         End Get
         Set(ByVal value As sendMailReportConfig)
-            settings.setValue(userConfigValue.sendReportByMail, value, "Everyone", "Everyone")
+            settings.setValue(userConfigValue.sendReportByMailConfig, value, "Everyone", "Everyone")
         End Set
     End Property
 
@@ -464,14 +464,14 @@ Public Class remoteSettings
         Get
             ' Local password options are per computer, while the domain options below are
             ' global. A missing value reads as a new default object that is not stored.
-            Dim result As opcionesContrasenaOptions = settings.getValue(userConfigValue.passwordAccountLocalOptions, equipo, "Everyone")
+            Dim result As opcionesContrasenaOptions = settings.getValue(userConfigValue.opcionesContrasenaLocalOptions, equipo, "Everyone")
             If result Is Nothing Then
                 Return New opcionesContrasenaOptions
             End If
             Return result
         End Get
         Set(ByVal value As opcionesContrasenaOptions)
-            settings.setValue(userConfigValue.passwordAccountLocalOptions, value, equipo, "Everyone")
+            settings.setValue(userConfigValue.opcionesContrasenaLocalOptions, value, equipo, "Everyone")
         End Set
     End Property
 
@@ -481,14 +481,14 @@ Public Class remoteSettings
     ''' </summary>
     Public Shared Property passwordAccountDomainOptions As opcionesContrasenaOptions
         Get
-            Dim result As opcionesContrasenaOptions = settings.getValue(userConfigValue.passwordAccountDomainOptions, "Everyone", "Everyone")
+            Dim result As opcionesContrasenaOptions = settings.getValue(userConfigValue.opcionesContrasenaDomainOptions, "Everyone", "Everyone")
             If result Is Nothing Then
                 Return New opcionesContrasenaOptions
             End If
             Return result
         End Get
         Set(ByVal value As opcionesContrasenaOptions)
-            settings.setValue(userConfigValue.passwordAccountDomainOptions, value, "Everyone", "Everyone")
+            settings.setValue(userConfigValue.opcionesContrasenaDomainOptions, value, "Everyone", "Everyone")
         End Set
     End Property
 
@@ -497,7 +497,7 @@ Public Class remoteSettings
     ''' </summary>
     Public Shared Property usbBloqueado(equipo As String) As Boolean
         Get
-            Dim result = CBool(settings.getValue(userConfigValue.usbBloqueado, equipo, "Everyone"))
+            Dim result = CBool(settings.getValue(userConfigValue.usbLocked, equipo, "Everyone"))
             If Not result Then
                 result = False
             End If
@@ -505,7 +505,7 @@ Public Class remoteSettings
             Return result
         End Get
         Set(ByVal value As Boolean)
-            settings.setValue(userConfigValue.usbBloqueado, value, equipo, "Everyone")
+            settings.setValue(userConfigValue.usbLocked, value, equipo, "Everyone")
         End Set
     End Property
 
