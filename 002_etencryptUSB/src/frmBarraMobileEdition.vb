@@ -60,9 +60,9 @@ Public Class frmBarraMobileEdition : Implements frmPwd.frmPwdDelegate, frmNuevoP
         If sender.Equals(frmPwdForEcrypt) Then
 
             'ENCRIPTAR TODO EL CONTENIDO DE LA CARPETA SEGURA
-            Dim unidad = Environment.CurrentDirectory.Substring(0, 1)
+            Dim unidad = My.Application.Info.DirectoryPath
             Dim usbEncrypter As New frmCifrar(False, password)
-            For Each fileName As String In Directory.GetFiles(unidad & ":\Carpeta Segura", "*.*", SearchOption.AllDirectories)
+            For Each fileName As String In Directory.GetFiles(IO.Path.Combine(unidad, "carpeta segura"), "*.*", SearchOption.AllDirectories)
                 'Saltamos elementos que no deben cifrarse.
                 If debeIgnorarseParaCifrar(fileName) Then
                     Continue For
@@ -75,9 +75,9 @@ Public Class frmBarraMobileEdition : Implements frmPwd.frmPwdDelegate, frmNuevoP
         ElseIf sender.Equals(frmPwdForDecrypt) Then
 
             'DESENCRIPTAR TODO EL CONTENIDO DE LA CARPETA SEGURA
-            Dim unidad = Environment.CurrentDirectory.Substring(0, 1)
-            Dim usbDecrypter As New frmDescifrar(unidad & ":\Carpeta Segura", unidad & ":\Carpeta Segura", True, password, False)
-            For Each fileName As String In Directory.GetFiles(unidad & ":\Carpeta Segura", "*.*", SearchOption.AllDirectories)
+            Dim unidad = My.Application.Info.DirectoryPath
+            Dim usbDecrypter As New frmDescifrar(IO.Path.Combine(unidad, "carpeta segura"), IO.Path.Combine(unidad, "carpeta segura"), True, password, False)
+            For Each fileName As String In Directory.GetFiles(IO.Path.Combine(unidad, "carpeta segura"), "*.*", SearchOption.AllDirectories)
                 'Saltamos elementos que no deben descifrarse.
                 If debeIgnorarseParaDescifrar(fileName) Then
                     Continue For
@@ -91,9 +91,9 @@ Public Class frmBarraMobileEdition : Implements frmPwd.frmPwdDelegate, frmNuevoP
             sender.Close()
 
             'DESENCRIPTAR TODO EL CONTENIDO DE LA CARPETA SEGURA
-            Dim unidad = Environment.CurrentDirectory.Substring(0, 1)
-            Dim usbDecrypter As New frmDescifrar(unidad & ":\Carpeta Segura", unidad & ":\Carpeta Segura", True, password, True)
-            For Each fileName As String In Directory.GetFiles(unidad & ":\Carpeta Segura", "*.*", SearchOption.AllDirectories)
+            Dim unidad = My.Application.Info.DirectoryPath
+            Dim usbDecrypter As New frmDescifrar(IO.Path.Combine(unidad, "carpeta segura"), IO.Path.Combine(unidad, "carpeta segura"), True, password, True)
+            For Each fileName As String In Directory.GetFiles(IO.Path.Combine(unidad, "carpeta segura"), "*.*", SearchOption.AllDirectories)
                 'Saltamos elementos que no deben descifrarse.
                 If debeIgnorarseParaDescifrar(fileName) Then
                     Continue For
@@ -151,8 +151,8 @@ Public Class frmBarraMobileEdition : Implements frmPwd.frmPwdDelegate, frmNuevoP
 
     Private Sub btnDescifrarTodo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDescifrarSeleccion.Click
 
-        Dim unidad = Environment.CurrentDirectory.Substring(0, 1)
-        Dim path = unidad & ":\Carpeta Segura"
+        Dim unidad = My.Application.Info.DirectoryPath
+        Dim path = IO.Path.Combine(unidad, "carpeta segura")
         Dim frmDesencriptarSeleccion As New frmDesencriptarSeleccion(path)
         frmDesencriptarSeleccion.Show()
         Me.Close()
@@ -202,9 +202,9 @@ Public Class frmBarraMobileEdition : Implements frmPwd.frmPwdDelegate, frmNuevoP
 
     Public Sub didFinishEnteringPassword(ByVal password As String, ByVal sender As frmNuevoPwd) Implements frmNuevoPwd.frmNuevoPwdDelegate.didFinishEnteringPassword
         'ENCRIPTAR TODO EL CONTENIDO DE LA CARPETA SEGURA
-        Dim unidad = Environment.CurrentDirectory.Substring(0, 1)
+        Dim unidad = My.Application.Info.DirectoryPath
         Dim usbEncrypter As New frmCifrar(True, password)
-        For Each fileName As String In Directory.GetFiles(unidad & ":\Carpeta Segura", "*.*", SearchOption.AllDirectories)
+        For Each fileName As String In Directory.GetFiles(IO.Path.Combine(unidad, "carpeta segura"), "*.*", SearchOption.AllDirectories)
             'Saltamos elementos que no deben cifrarse.
             If debeIgnorarseParaCifrar(fileName) Then
                 Continue For

@@ -78,9 +78,9 @@ Public Class frmCifrar
         comprobaciones()
     End Sub
     Private Sub comprobaciones()
-        ' The drive comes from the first two characters of the current directory, so "E:\app"
-        ' checks "E:\Carpeta Segura". Without that folder the whole process is killed.
-        If Not Directory.Exists(Environment.CurrentDirectory.Substring(0, 2) & "\Carpeta Segura") Then
+        ' The secure folder is the one beside the program (the stick's root). Without it the
+        ' whole process is killed.
+        If Not Directory.Exists(IO.Path.Combine(My.Application.Info.DirectoryPath, "carpeta segura")) Then
             MessageBox.Show("No se ha encontrado ninguna carpeta con el nombre 'Carpeta Segura'.")
             Process.GetCurrentProcess.Kill()
         End If

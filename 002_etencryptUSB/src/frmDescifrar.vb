@@ -100,10 +100,10 @@ Public Class frmDescifrar
         comprobaciones()
     End Sub
     Private Sub comprobaciones()
-        ' Takes the drive part of the working directory, so "E:\app" checks "E:\Carpeta Segura".
+        ' Checks the secure folder beside the program (the stick's root).
         ' If it is missing, the process is killed right after the message, and nothing later in
         ' this form runs.
-        If Not IO.Directory.Exists(Environment.CurrentDirectory.Substring(0, 2) & "\Carpeta Segura") Then
+        If Not IO.Directory.Exists(IO.Path.Combine(My.Application.Info.DirectoryPath, "carpeta segura")) Then
             MessageBox.Show("No se ha encontrado ninguna carpeta con el nombre 'Carpeta Segura'.")
             Process.GetCurrentProcess.Kill()
         End If
@@ -117,12 +117,11 @@ Public Class frmDescifrar
             Dim carpeta As String
             ' "C:\x\docs\a.txt.cryx" gives "a.txt". Every ".cryx" in the name is removed, not just
             ' the suffix.
-            filename = e.Substring(e.LastIndexOf("\") + 1).Replace(".cryx", "")
+            filename = Path.GetFileName(e).Replace(".cryx", "")
             Try
-                ' With folder "C:\x", the parent "C:\x\docs" gives "\docs". With no backslash in
-                ' the path, or with an empty folder, this throws, and the fallback subfolder is
-                ' used.
-                carpeta = e.Substring(0, e.LastIndexOf("\")).Replace(folder, "")
+                ' With folder "C:\x", the parent "C:\x\docs" gives "\docs". With an empty
+                ' folder, this throws, and the fallback subfolder is used.
+                carpeta = Path.GetDirectoryName(e).Replace(folder, "")
             Catch ex As Exception
                 carpeta = "descifrados"
             End Try

@@ -28,7 +28,7 @@ Public Class frmDesencriptarSeleccion : Implements frmPwd.frmPwdDelegate
                 Dim newtreenode As New TreeNode
                 newtreenode.Tag = newpath
                 ' Text is the part after the last backslash, e.g. "E:\docs\a.cryx" gives "a.cryx".
-                newtreenode.Text = newpath.Substring(newpath.LastIndexOf("\") + 1)
+                newtreenode.Text = Path.GetFileName(newpath)
                 newtreenode.Name = newpath
 
                 If parentnode Is Nothing Then
@@ -52,7 +52,7 @@ Public Class frmDesencriptarSeleccion : Implements frmPwd.frmPwdDelegate
 
             Dim newtreenode As New TreeNode
             newtreenode.Tag = nuevacarpeta
-            newtreenode.Text = nuevacarpeta.Substring(nuevacarpeta.LastIndexOf("\") + 1)
+            newtreenode.Text = Path.GetFileName(nuevacarpeta)
             newtreenode.Name = nuevacarpeta
 
             If parentnode Is Nothing Then
@@ -180,9 +180,8 @@ Public Class frmDesencriptarSeleccion : Implements frmPwd.frmPwdDelegate
 
     Public Sub didEnterPassword(password As String, sender As frmPwd) Implements frmPwd.frmPwdDelegate.didEnterPassword
 
-        ' The second path uses the current directory's drive letter, e.g. "E:\tools" gives
-        ' "E:\Carpeta Segura".
-        Dim fd As New frmDescifrar(selectedPath, Environment.CurrentDirectory.Substring(0, 1) + ":\Carpeta Segura", False, password, False)
+        ' The second path is the secure folder beside the program (the stick's root).
+        Dim fd As New frmDescifrar(selectedPath, IO.Path.Combine(My.Application.Info.DirectoryPath, "carpeta segura"), False, password, False)
         fd.aencriptar = New List(Of String)
 
         For Each newnode As TreeNode In getSelectedNodeCollection(Nothing)

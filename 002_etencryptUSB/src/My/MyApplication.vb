@@ -20,7 +20,7 @@ Namespace My
         Public Sub arranquePrograma(sender As Object, e As Microsoft.VisualBasic.ApplicationServices.StartupEventArgs) Handles Me.Startup
             Dim psswrd As String
 
-            If System.Environment.CurrentDirectory.Substring(0, 2).ToLower = Environ("HOMEDRIVE").ToLower Then
+            If System.Environment.CurrentDirectory.Substring(0, 2).ToLower = LCase(Environ("HOMEDRIVE")) Then
 
                 MessageBox.Show("El programa no se puede ejecutar en esta unidad.", "Unidad no válida")
                 e.Cancel = True
