@@ -2,7 +2,7 @@
 ''' DAL jobs on a SQLite database that each test creates and logs in to, as 003's login does.
 ''' </summary>
 Public Class DALTests
-    Implements DAL.DAL.connectionDelegate
+    Implements DAL.DAL.connectionDelegate, IDisposable
 
     Private ReadOnly db As DAL.DAL
     Private fallo As DAL.DAL.testConnectionResult? = Nothing
@@ -17,6 +17,12 @@ Public Class DALTests
         Assert.True(nueva.connectionIsCorrect("", "", "clave", False))
         db = DAL.DAL.defaultConnection()
         db.connectionDelegateObject = Me
+    End Sub
+
+    ' Later test assemblies start again in SQL Server mode.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        File.Delete(localSettings.sqlLiteDatabasePath)
+        File.Delete(localSettings.sqlLiteInternetDatabasePath)
     End Sub
 
     Public Sub didFinishSuccessfullyConnectionIsCorrect(sqlConnectionString As String, internetConnectionString As String, isDefaultPassword As Boolean, sender As DAL.DAL) Implements DAL.DAL.connectionDelegate.didFinishSuccessfullyConnectionIsCorrect
