@@ -28,14 +28,14 @@ namespace obvaVio.Tests
 
     public class notifyTests : IClassFixture<baseDeDatosSQLite>
     {
-        // A program folder whose solvirio.exe and selvaRex.exe only leave a mark when started.
+        // A program folder whose solvirio.exe and selvaRex.exe leave a mark when started, then run a while.
         private static string programFolder()
         {
             string dir = Path.Combine(Path.GetTempPath(), "obvaVio.Tests", Guid.NewGuid().ToString("N")) + "/";
             Directory.CreateDirectory(dir);
             foreach (string exe in new[] { "solvirio.exe", "selvaRex.exe" })
             {
-                File.WriteAllText(dir + exe, "#!/bin/sh\ntouch \"$0.started\"\n");
+                File.WriteAllText(dir + exe, "#!/bin/sh\ntouch \"$0.started\"\nsleep 8\n");
                 Process.Start("chmod", "+x " + dir + exe).WaitForExit();
             }
             solvirioSettings.localSettings.rutaPrograma = dir;
@@ -44,7 +44,7 @@ namespace obvaVio.Tests
 
         private static bool started(string file)
         {
-            for (int i = 0; i < 50 && !File.Exists(file + ".started"); i++) Thread.Sleep(100);
+            for (int i = 0; i < 30 && !File.Exists(file + ".started"); i++) Thread.Sleep(100);
             bool result = File.Exists(file + ".started");
             File.Delete(file + ".started");
             return result;
@@ -92,6 +92,10 @@ namespace obvaVio.Tests
             fenviRia.remoteSettings.set_servicioActivo(obvavio.My.MyProject.Computer.Name, "Everyone", true);
             n.timer2Tick(null, EventArgs.Empty);
             Assert.True(started(dir + "selvaRex.exe"));
+
+            // The one started is still running.
+            n.timer2Tick(null, EventArgs.Empty);
+            Assert.False(started(dir + "selvaRex.exe"));
         }
 
         [Fact]
@@ -124,7 +128,7 @@ namespace obvaVio.Tests
             finally
             {
                 obvaVio.Kill();
-                server.Kill();
+                if (!server.HasExited) server.Kill();
             }
         }
     }
