@@ -41,7 +41,8 @@ CREATE TABLE urls(id INTEGER PRIMARY KEY AUTOINCREMENT, url TEXT, host TEXT, ref
 
     Public Overrides Function connectionIsCorrect(ByVal serverName As String, ByVal databaseName As String, ByVal programPassword As String, ByVal windowsAuthenticationMode As Boolean, Optional ByVal sqlUser As String = "", Optional ByVal sqlPassword As String = "") As Boolean
         Try
-            If Not File.Exists(solvirioSettings.localSettings.sqlLiteDatabasePath) Then
+            ' An empty file is a standalone install whose database is not created yet.
+            If Not File.Exists(solvirioSettings.localSettings.sqlLiteDatabasePath) OrElse New FileInfo(solvirioSettings.localSettings.sqlLiteDatabasePath).Length = 0 Then
                 connectionDelegateObject?.didFailConnectionIsCorrect(testConnectionResult.databaseNotExists, "", Me)
                 Return False
             End If
