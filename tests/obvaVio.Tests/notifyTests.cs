@@ -118,6 +118,8 @@ namespace obvaVio.Tests
             string folder = Path.GetDirectoryName(typeof(notify).Assembly.Location) + "/";
             Process server = Process.Start("mono", "\"" + folder + "licenceMaintenanceServer.exe\"");
             solvirioSettings.localSettings.numberOfFailedLicenceChecks = 0;
+            // With the service on, this obvaVio would start selvaRex, and selvaRex another obvaVio.
+            fenviRia.remoteSettings.set_servicioActivo(obvavio.My.MyProject.Computer.Name, "Everyone", false);
             Process obvaVio = Process.Start("mono", "\"" + typeof(notify).Assembly.Location + "\"");
             try
             {
