@@ -84,13 +84,23 @@ Partial Public Class informes
 
         InitializeComponent()
     End Sub
-    ' The alert callbacks; the reports issue gives _alertOldDatabase its job.
+    ' The old-database alert opens oldInformes on the connection string typed; the export alert
+    ' opens the saved report.
     Public Sub didAccept(ByVal textBoxes As List(Of TextBox), ByVal sender As alertViewForm) Implements alertViewForm.alertViewFormDelegate.didAccept
         sender.Close()
+        If sender Is _alertOldDatabase Then
+            alertOldDatabase = Nothing
+            solvirioSettings.localSettings.oldConnectionString = textBoxes(0).Text
+            Dim formOldInformes As New oldInformes
+            formOldInformes.Show()
+        ElseIf sender Is alertInformeAplicaciones Then
+            Process.Start(rutaInforme)
+        End If
     End Sub
 
     Public Sub didCancel(ByVal sender As alertViewForm) Implements alertViewForm.alertViewFormDelegate.didCancel
         sender.Close()
+        If sender Is _alertOldDatabase Then alertOldDatabase = Nothing
     End Sub
 
 End Class

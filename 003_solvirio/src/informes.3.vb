@@ -48,20 +48,20 @@ Partial Public Class informes
                 appRow.Usuario = solvirioSettings.Encriptar.DecryptText(appRow.Usuario.Replace("encrypted_", ""))
 
                 appRow.Proceso = solvirioSettings.Encriptar.DecryptText(appRow.Proceso.Replace("encrypted_", ""))
+            End If
 
-                ' Masking happens only inside this branch, so a row whose Equipo has no prefix is
-                ' shown as stored, never masked. With per-computer licensing the computer name is
-                ' looked up in listOfIgnored, otherwise the user name.
-                If brain.lic.isPerComputer Then
-                    If listOfIgnored.Contains(appRow.Equipo) Then
-                        ' Only the process is replaced. User and computer stay visible so the
-                        ' unlicensed entry can still be identified.
-                        appRow.Proceso = My.Resources.defaults.main_reports_equipoNoLicenciado
-                    End If
-                Else
-                    If listOfIgnored.Contains(appRow.Usuario) Then
-                        appRow.Proceso = My.Resources.defaults.main_reports_usuarioNoLicenciado
-                    End If
+            ' DAL already decrypts the rows it reads, so masking applies to every row. With
+            ' per-computer licensing the computer name is looked up in listOfIgnored, otherwise
+            ' the user name.
+            If brain.lic.isPerComputer Then
+                If listOfIgnored.Contains(appRow.Equipo) Then
+                    ' Only the process is replaced. User and computer stay visible so the
+                    ' unlicensed entry can still be identified.
+                    appRow.Proceso = My.Resources.defaults.main_reports_equipoNoLicenciado
+                End If
+            Else
+                If listOfIgnored.Contains(appRow.Usuario) Then
+                    appRow.Proceso = My.Resources.defaults.main_reports_usuarioNoLicenciado
                 End If
             End If
 
@@ -124,15 +124,15 @@ Partial Public Class informes
                     original = original.Replace("Descifrado", My.Resources.defaults.main_reports_decrypted)
                     row.Fichero = original
                 End If
+            End If
 
-                If brain.lic.isPerComputer Then
-                    If listOfIgnored.Contains(row.Equipo) Then
-                        row.Fichero = My.Resources.defaults.main_reports_equipoNoLicenciado
-                    End If
-                Else
-                    If listOfIgnored.Contains(row.Usuario) Then
-                        row.Fichero = My.Resources.defaults.main_reports_usuarioNoLicenciado
-                    End If
+            If brain.lic.isPerComputer Then
+                If listOfIgnored.Contains(row.Equipo) Then
+                    row.Fichero = My.Resources.defaults.main_reports_equipoNoLicenciado
+                End If
+            Else
+                If listOfIgnored.Contains(row.Usuario) Then
+                    row.Fichero = My.Resources.defaults.main_reports_usuarioNoLicenciado
                 End If
             End If
 
@@ -193,17 +193,17 @@ Partial Public Class informes
                 row.Usuario = solvirioSettings.Encriptar.DecryptText(row.Usuario.Replace("encrypted_", ""))
 
                 row.ProgramaUsado = solvirioSettings.Encriptar.DecryptText(row.ProgramaUsado.Replace("encrypted_", ""))
+            End If
 
-                If brain.lic.isPerComputer Then
-                    ' Only the file name is masked. Access type, user, computers and program stay
-                    ' as decrypted.
-                    If listOfIgnored.Contains(row.Equipo) Then
-                        row.NombreFichero = My.Resources.defaults.main_reports_equipoNoLicenciado
-                    End If
-                Else
-                    If listOfIgnored.Contains(row.Usuario) Then
-                        row.NombreFichero = My.Resources.defaults.main_reports_usuarioNoLicenciado
-                    End If
+            If brain.lic.isPerComputer Then
+                ' Only the file name is masked. Access type, user, computers and program stay
+                ' as decrypted.
+                If listOfIgnored.Contains(row.Equipo) Then
+                    row.NombreFichero = My.Resources.defaults.main_reports_equipoNoLicenciado
+                End If
+            Else
+                If listOfIgnored.Contains(row.Usuario) Then
+                    row.NombreFichero = My.Resources.defaults.main_reports_usuarioNoLicenciado
                 End If
             End If
 
@@ -270,24 +270,24 @@ Partial Public Class informes
                 row._url = solvirioSettings.Encriptar.DecryptText(row._url.Replace("encrypted_", ""))
 
                 row._usuario = solvirioSettings.Encriptar.DecryptText(row._usuario.Replace("encrypted_", ""))
+            End If
 
-                ' On an unlicensed entry the url, host, referer and IP are all masked, but user
-                ' and computer remain shown. Open, copy and block from the context menu then act
-                ' on the mask text.
-                If brain.lic.isPerComputer Then
-                    If listOfIgnored.Contains(row._equipo) Then
-                        row._host = My.Resources.defaults.main_reports_equipoNoLicenciado
-                        row._referer = My.Resources.defaults.main_reports_equipoNoLicenciado
-                        row._url = My.Resources.defaults.main_reports_equipoNoLicenciado
-                        row._ip = My.Resources.defaults.main_reports_equipoNoLicenciado
-                    End If
-                Else
-                    If listOfIgnored.Contains(row._usuario) Then
-                        row._host = My.Resources.defaults.main_reports_usuarioNoLicenciado
-                        row._ip = My.Resources.defaults.main_reports_usuarioNoLicenciado
-                        row._referer = My.Resources.defaults.main_reports_usuarioNoLicenciado
-                        row._url = My.Resources.defaults.main_reports_usuarioNoLicenciado
-                    End If
+            ' On an unlicensed entry the url, host, referer and IP are all masked, but user
+            ' and computer remain shown. Open, copy and block from the context menu then act
+            ' on the mask text.
+            If brain.lic.isPerComputer Then
+                If listOfIgnored.Contains(row._equipo) Then
+                    row._host = My.Resources.defaults.main_reports_equipoNoLicenciado
+                    row._referer = My.Resources.defaults.main_reports_equipoNoLicenciado
+                    row._url = My.Resources.defaults.main_reports_equipoNoLicenciado
+                    row._ip = My.Resources.defaults.main_reports_equipoNoLicenciado
+                End If
+            Else
+                If listOfIgnored.Contains(row._usuario) Then
+                    row._host = My.Resources.defaults.main_reports_usuarioNoLicenciado
+                    row._ip = My.Resources.defaults.main_reports_usuarioNoLicenciado
+                    row._referer = My.Resources.defaults.main_reports_usuarioNoLicenciado
+                    row._url = My.Resources.defaults.main_reports_usuarioNoLicenciado
                 End If
             End If
 

@@ -182,7 +182,6 @@ Partial Class informes
         Me.TabPage1.Controls.Add(Me.StatusStrip1)
         Me.TabPage1.Controls.Add(Me.ToolStrip1)
         Me.TabPage1.Controls.Add(Me.Panel1)
-        Me.TabPage1.ImageKey = My.Resources.defaults.manageUsers_alert
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.ToolTipText = My.Resources.defaults.manageUsers_alert
         Me.TabPage1.UseVisualStyleBackColor = True
@@ -376,7 +375,6 @@ Partial Class informes
         Me.TabPage2.Controls.Add(Me.StatusStrip2)
         Me.TabPage2.Controls.Add(Me.toolstripFicheros)
         Me.TabPage2.Controls.Add(Me.Panel2)
-        Me.TabPage2.ImageKey = My.Resources.defaults.manageUsers_alert
         Me.TabPage2.Name = "TabPage2"
         Me.TabPage2.ToolTipText = My.Resources.defaults.manageUsers_alert
         Me.TabPage2.UseVisualStyleBackColor = True
@@ -599,7 +597,6 @@ Partial Class informes
         Me.TabPage5.Controls.Add(Me.StatusStrip3)
         Me.TabPage5.Controls.Add(Me.ToolStrip3)
         Me.TabPage5.Controls.Add(Me.Panel3)
-        Me.TabPage5.ImageKey = My.Resources.defaults.manageUsers_alert
         Me.TabPage5.Name = "TabPage5"
         Me.TabPage5.ToolTipText = My.Resources.defaults.manageUsers_alert
         Me.TabPage5.UseVisualStyleBackColor = True
@@ -866,7 +863,6 @@ Partial Class informes
         Me.TabPage3.Controls.Add(Me.StatusStrip4)
         Me.TabPage3.Controls.Add(Me.ToolStrip2)
         Me.TabPage3.Controls.Add(Me.Panel4)
-        Me.TabPage3.ImageKey = My.Resources.defaults.manageUsers_alert
         Me.TabPage3.Name = "TabPage3"
         Me.TabPage3.ToolTipText = My.Resources.defaults.manageUsers_alert
         Me.TabPage3.UseVisualStyleBackColor = True

@@ -11,7 +11,7 @@ Partial Public Class oldInformes
     ''' <summary>
     ''' Supplies the report queries, the license mode and the list of ignored computers or users.
     ''' </summary>
-    Public Property brain As oldInformesBrain
+    Public Property brain As oldInformesBrain = New oldInformesBrain
 
 #Region "Properties"
 
