@@ -229,6 +229,7 @@ Public Class OpcionesContrasena
 
         Dim options As New opcionesContrasenaOptions
 
+        options.tiempoInactividadEnMinutos = numIdle.Value
         options.longitudMinimaContrasenaMaximo14 = numlomgmin.Value
         options.vigenciaMaximaEnDias = numvigmax.Value
         options.vigenciaMinimaEnDias = numvigmin.Value

@@ -44,10 +44,9 @@ Public Class gestionarLicencia
     End Sub
 
     Private Sub loadListViews()
-        ' Assigning Nothing goes through the setters. The next read of each list fetches it again
-        ' from brain. For listOfIgnored it also writes Nothing to
-        ' remoteSettings.listOfIgnoredComputers.
-        listOfIgnored = Nothing
+        ' Clearing the caches makes the next read of each list fetch it again from brain. The
+        ' ignored list is cleared past its setter, which would store Nothing as the ignored list.
+        _listOfIgnored = Nothing
         listOfLicenced = Nothing
         lvEquiposLicenciados.Items.Clear()
         lvEquiposIgnorados.Items.Clear()
@@ -160,8 +159,13 @@ Public Class gestionarLicencia
             Return _listOfIgnored
         End Get
         Set(value As List(Of String))
-            ' remoteSettings is written before the local cache is updated.
-            remoteSettings.listOfIgnoredComputers = value
+            ' remoteSettings is written before the local cache is updated, in the list the brain
+            ' reads for this licence: computers or users.
+            If lic.isPerComputer Then
+                remoteSettings.listOfIgnoredComputers = value
+            Else
+                remoteSettings.listOfIgnoredUsers = value
+            End If
             _listOfIgnored = value
         End Set
     End Property

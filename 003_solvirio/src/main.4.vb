@@ -29,7 +29,7 @@ Partial Public Class main
     Public Function didChangeUICulture() Implements uiCultureChangeDelegate.didChangeUICulture
         Try
 
-            Shell(localSettings.rutaPrograma() + "encrypt2.exe /install", vbHide, True)
+            Shell(localSettings.rutaPrograma() + "Encrypt2.exe /install", vbHide, True)
 
             Dim proceso As System.Diagnostics.Process
 
@@ -72,7 +72,7 @@ Partial Public Class main
             f = New loadingIndeterminate(My.Resources.defaults.main_changeLanguage)
             f.Show()
 
-            Shell(localSettings.rutaPrograma() + "encrypt2.exe /uninstall", vbHide, True)
+            Shell(localSettings.rutaPrograma() + "Encrypt2.exe /uninstall", vbHide, True)
 
         Catch ex As Exception
 
