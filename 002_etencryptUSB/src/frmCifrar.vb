@@ -109,9 +109,8 @@ Public Class frmCifrar
     Private Sub encriptar(ByVal e As String)
         Try
             ' Swaps the last extension for ".cryx", so "E:\docs\report.docx" becomes
-            ' "E:\docs\report.cryx". A path with no dot throws here, and that failure is logged
-            ' like any other.
-            Dim tempcrxypath = e.Substring(0, (e.LastIndexOf("."))) & ".cryx"
+            ' "E:\docs\report.cryx"; a name without extension gets ".cryx" added.
+            Dim tempcrxypath = Path.ChangeExtension(e, ".cryx")
             _crypto.EncryptFile(e, tempcrxypath, pwd, False)
             ' The original is deleted only when both the encrypted copy and the original exist.
             If File.Exists(tempcrxypath) And File.Exists(e) Then
