@@ -199,4 +199,17 @@ Public Class etencryptUSBTests
         Assert.Contains(enUso, log.txtLog.Text)
         Assert.Equal("mundo", File.ReadAllText(enUso))
     End Sub
+
+    <Fact>
+    Public Sub aFileEncryptedByEncrypt2DecryptsHereAndTheOtherWayRound()
+        Directory.CreateDirectory(carpeta)
+        File.WriteAllText(Path.Combine(carpeta, "a.txt"), "hola")
+        Using escritorio As New CryptTest.cryptoLib.Crypto, usb As New Crypto
+            escritorio.EncryptFile(Path.Combine(carpeta, "a.txt"), Path.Combine(carpeta, "a.cryx"), "clave", False)
+            Assert.Equal("txt", usb.DecryptFile(Path.Combine(carpeta, "a.cryx"), Path.Combine(carpeta, "b"), "clave"))
+            usb.EncryptFile(Path.Combine(carpeta, "b.txt"), Path.Combine(carpeta, "b.cryx"), "clave", False)
+            escritorio.DecryptFile(Path.Combine(carpeta, "b.cryx"), Path.Combine(carpeta, "c"), "clave")
+        End Using
+        Assert.Equal("hola", File.ReadAllText(Path.Combine(carpeta, "c.txt")))
+    End Sub
 End Class
