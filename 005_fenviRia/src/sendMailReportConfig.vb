@@ -7,7 +7,7 @@ Public Class sendMailReportConfig
     Public Property SMTPUsuario() As String = ""
     Public Property SMTPContrasena() As String = ""
     Public Property CifradoContrasena() As String = ""
-    Public Property intervaloDias() As Integer = 0
+    Public Property intervaloDias() As Integer = 1
     Private _fechaUltimoEnvio As Date
     Public Property fechaUltimoEnvio() As Date
         Set(ByVal value As Date)
