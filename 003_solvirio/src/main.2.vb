@@ -87,28 +87,6 @@ Partial Public Class main
     End Property
 #End Region
 
-#Region "Files and internet tabs: loaders"
-    Private Sub loadListOfDirectoriesTreeView()
-        tvFicheros.Nodes.Clear()
-        For Each d As DAL.directorio In listOfDirectories
-            tvFicheros.Nodes.Add(New TreeNode(d.nombre) With {.Tag = d})
-        Next
-        showOrHideTutorialPanels()
-    End Sub
-
-    Private Sub loadListOfForbiddenURLs()
-        lvWebsRestringidas.Items.Clear()
-        For Each url As String In listOfForbiddenURLs
-            lvWebsRestringidas.Items.Add(url)
-        Next
-    End Sub
-
-    Private Sub loadInternetTab()
-        cbMonitorizarInternet.Checked = fenviRia.remoteSettings.monitorInternet(selectedPCName)
-        cbImpedirWebs.Checked = fenviRia.remoteSettings.forbidAccessToSomeInternetWebsites(selectedPCName)
-    End Sub
-#End Region
-
 #Region "Summary tab"
     ''' <summary>
     ''' The three summary lines: protected applications, watched folders and USB drives, and web
@@ -158,28 +136,6 @@ Partial Public Class main
                 tsbEliminar_Click(Me, Nothing)
             End If
         End If
-    End Sub
-#End Region
-
-#Region "Alert forms"
-    Public Sub didAccept(ByVal textBoxes As List(Of TextBox), ByVal sender As alertViewForm) Implements alertViewForm.alertViewFormDelegate.didAccept
-        If sender Is alertMail Then
-            Dim config = fenviRia.remoteSettings.sendReportByMailConfig
-            config.destinatario = textBoxes(0).Text
-            fenviRia.remoteSettings.sendReportByMailConfig = config
-            closeMailAlert()
-        End If
-    End Sub
-
-    Public Sub didCancel(ByVal sender As alertViewForm) Implements alertViewForm.alertViewFormDelegate.didCancel
-        If sender Is alertMail Then closeMailAlert()
-    End Sub
-
-    ' showMailPopup hid and disabled this form while the mail alert is open.
-    Private Sub closeMailAlert()
-        alertMail.Close()
-        Me.Enabled = True
-        Me.Opacity = 1
     End Sub
 #End Region
 

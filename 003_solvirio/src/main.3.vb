@@ -345,7 +345,7 @@ Partial Public Class main
     End Sub
 
     Public Property alertViewAñadirAplicacion As alertViewForm
-    Private Sub tsmiEscribirManual_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmiEscribirManual_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiEscribirManual.Click
 
         alertViewAñadirAplicacion = New alertViewForm(My.Resources.defaults.main_applications_alertViewAñadirAplicacion, My.Resources.defaults.main_applications_alertViewAñadirAplicacion2, My.Resources.defaults.main_applications_alertViewAñadirAplicacion3, My.Resources.defaults.main_applications_alertViewAñadirAplicacion4, New String() {My.Resources.defaults.main_applications_alertViewAñadirAplicacion5})
         alertViewAñadirAplicacion.delegateObj = Me
@@ -376,7 +376,7 @@ Partial Public Class main
         cbPedirPwd.Checked = If(currentlySelectedApp.modo = aplicacion.modoMonitorizacion.pedirPassword, True, False)
     End Sub
     Public Property alertViewEliminarAplicacion As alertViewForm
-    Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub tsbEliminar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsbEliminar.Click
         If tvAplicaciones.SelectedNode IsNot Nothing Then
             alertViewEliminarAplicacion = New alertViewForm(My.Resources.defaults.main_applications_alertViewEliminarAplicacion, My.Resources.defaults.main_applications_alertViewEliminarAplicacion2 & " " & tvAplicaciones.SelectedNode.Text & " " & My.Resources.defaults.main_applications_alertViewEliminarAplicacion3, My.Resources.defaults.main_applications_alertViewEliminarAplicacion4, My.Resources.defaults.main_applications_alertViewEliminarAplicacion5 & " " & tvAplicaciones.SelectedNode.Text, New String() {})
             alertViewEliminarAplicacion.delegateObj = Me
@@ -449,7 +449,7 @@ Partial Public Class main
         loadListOfApplicationsTreeView()
     End Sub
 
-    Private Sub tsmiTodasAnteriores_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub tsmiTodasAnteriores_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles tsmiTodasAnteriores.Click
         ' Generamos la lista de ficheros a añadir
         Dim fileNamesList As List(Of String) = New List(Of String)
         fileNamesList.AddRange(New String() {"winword.exe", "excel.exe", "msaccess.exe", "outlook.exe", "powerpnt.exe", "onenote.exe"})
@@ -472,11 +472,11 @@ Partial Public Class main
         linkUsuariosSinAcceso.Visible = cbPedirPwd.Checked
         pbUsuarios.Visible = cbPedirPwd.Checked
     End Sub
-    Private Sub cbGenerarInforme_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cbGenerarInforme_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbGenerarInforme.CheckedChanged
         Dim showAplicarAplicaciones As Boolean = comprobarSiHayCambios()
         btnAplicarAplicaciones.Visible = showAplicarAplicaciones
     End Sub
-    Private Sub btnAplicarAplicaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub btnAplicarAplicaciones_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnAplicarAplicaciones.Click
         Try
             currentlySelectedApp.monitorizado = cbGenerarInforme.Checked
             ' The checkbox maps to only two modes. Any other stored mode is overwritten with

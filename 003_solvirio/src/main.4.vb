@@ -219,12 +219,17 @@ Public Class aplicacionesBrain
     End Function
 
     ''' <summary>
-    ''' ShowDialog runs its own message loop on this separate thread, so the caller keeps working.
-    ''' The dialog ends only when the thread is aborted.
+    ''' Application.Run runs its own message loop on this separate thread, so the caller keeps working.
+    ''' The window ends only when the thread is aborted; the Finally takes it down then. (A modal
+    ''' loop here would disable the forms of every thread under Mono, and an abort leaves them so.)
     ''' </summary>
     Private Sub showLoading(ByVal param As String)
         Dim f = New loadingIndeterminate(param)
-        f.ShowDialog()
+        Try
+            Application.Run(f)
+        Finally
+            f.Dispose()
+        End Try
     End Sub
     Public Function getListOfApplications(ByVal computerName As String) As List(Of DAL.aplicacion)
         Return Me.connection.getListOfApplications(computerName)
@@ -451,11 +456,11 @@ Public Class ficherosBrain
         If remoteSettings.usbBloqueado(My.Computer.Name) Then
             'Deshabilitamos el USB
             solvirio.RegistryClass.HKLM.write("SYSTEM\CurrentControlSet\services\USBSTOR", "Start", 4)
-            solvirio.RegistryClass.HKCR.write("SYSTEM\CurrentControlSet\Control\StorageDevicePolicies", "WriteProtect", 1)
+            solvirio.RegistryClass.HKLM.write("SYSTEM\CurrentControlSet\Control\StorageDevicePolicies", "WriteProtect", 1)
         Else
             'Habilitamos el USB
             solvirio.RegistryClass.HKLM.write("SYSTEM\CurrentControlSet\services\USBSTOR", "Start", 3)
-            solvirio.RegistryClass.HKCR.write("SYSTEM\CurrentControlSet\Control\StorageDevicePolicies", "WriteProtect", 0)
+            solvirio.RegistryClass.HKLM.write("SYSTEM\CurrentControlSet\Control\StorageDevicePolicies", "WriteProtect", 0)
         End If
 
         Threading.Thread.Sleep(500)
@@ -544,7 +549,11 @@ Public Class ficherosBrain
     End Function
     Private Sub showLoading(ByVal param As String)
         Dim f = New loadingIndeterminate(param)
-        f.ShowDialog()
+        Try
+            Application.Run(f)
+        Finally
+            f.Dispose()
+        End Try
     End Sub
 End Class
 ''' <summary>

@@ -32,10 +32,10 @@ Public Class HKLM
     ''' <summary>
     ''' Creates the path one segment at a time, each under the path built so far. E.g.
     ''' "SOFTWARE\A\B" creates SOFTWARE, then SOFTWARE\A, then SOFTWARE\A\B, keeping keys that
-    ''' already exist. The value is stored as a string. Failures such as denied write access are
-    ''' logged, not thrown.
+    ''' already exist. The value keeps its kind: a String is stored as REG_SZ, an Integer as
+    ''' REG_DWORD. Failures such as denied write access are logged, not thrown.
     ''' </summary>
-    Shared Sub write(ByVal registryPath As String, ByVal entry As String, ByVal value As String)
+    Shared Sub write(ByVal registryPath As String, ByVal entry As String, ByVal value As Object)
         Try
             Dim nodos = registryPath.Split("\")
             Dim root = ""
