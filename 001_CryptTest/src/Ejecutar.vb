@@ -8,10 +8,14 @@ Public Class Ejecutar
     Public Event FinEjecucion(ByVal ruta As String)
 
     Public Sub Run(ByVal ruta As String)
+        ' Off Windows the desktop's opener (xdg-open) stands for the shell's file association.
+        Dim inicio = If(Environment.OSVersion.Platform = PlatformID.Unix,
+                        New ProcessStartInfo("xdg-open", Chr(34) & ruta & Chr(34)) With {.UseShellExecute = False},
+                        New ProcessStartInfo(ruta) With {.UseShellExecute = True})
         Dim contexto = If(SynchronizationContext.Current, New SynchronizationContext())
         Dim espera As New Thread(Sub()
                                      Try
-                                         Using programa = Process.Start(New ProcessStartInfo(ruta) With {.UseShellExecute = True})
+                                         Using programa = Process.Start(inicio)
                                              If programa IsNot Nothing Then programa.WaitForExit()
                                          End Using
                                      Catch ex As Exception

@@ -123,9 +123,10 @@ Public Class Progreso
 
     ''' <summary>
     ''' Each action gets its own thread. The Start methods only do work when InvokeRequired is true,
-    ''' which holds only off the UI thread.
+    ''' which holds only off the UI thread. They start once the form is shown: under Mono a worker
+    ''' still reads InvokeRequired as False during Load, and would then do nothing.
     ''' </summary>
-    Private Sub Progreso_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Progreso_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
 
         If action = cryptoAction.encrypt Then
             Dim encryptingThread As New Thread(AddressOf StartEncrypt)
@@ -338,9 +339,12 @@ Public Class Progreso
                     ' application. With several files, Yes stops everything, and No logs the error
                     ' and moves on to the next file.
                     If filesToProcess.Count = 1 Then
-                        Me.Hide()
-                        MessageBox.Show(My.Resources.defaults.progress_incorrect_pass)
-                        Application.Exit()
+                        ' The form is hidden from its own thread: Hide from this worker hangs under Mono.
+                        Me.Invoke(Sub()
+                                      Me.Hide()
+                                      MessageBox.Show(My.Resources.defaults.progress_incorrect_pass)
+                                      Application.Exit()
+                                  End Sub)
                     Else
                         If MessageBox.Show(My.Resources.defaults.progress_1 & " " & currentFile & vbNewLine &
                                            My.Resources.defaults.progress_2,
@@ -380,9 +384,11 @@ Public Class Progreso
                     If File.Exists(errorFile) Then File.Delete(errorFile)
                     ' Any failure in run mode is reported as a wrong password and ends the
                     ' application.
-                    Me.Hide()
-                    MessageBox.Show(My.Resources.defaults.progress_incorrect_pass)
-                    Application.Exit()
+                    Me.Invoke(Sub()
+                                  Me.Hide()
+                                  MessageBox.Show(My.Resources.defaults.progress_incorrect_pass)
+                                  Application.Exit()
+                              End Sub)
                 End Try
             Next
         End If

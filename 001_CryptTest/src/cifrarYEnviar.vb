@@ -66,11 +66,11 @@ Public Class cifrarYEnviar
                 If cbDescifrarOnline.Checked Then
                     ' For browser decryption the attachment takes the source name with ".html",
                     ' e.g. "a.pdf" gives "a.html".
-                    cryxFileName = fileInfo.Name.Replace(fileInfo.Extension, "") & ".html"
+                    cryxFileName = IO.Path.GetFileNameWithoutExtension(fileInfo.Name) & ".html"
                     tosend = My.Resources.defaults.Mail_2 & vbNewLine & cryxFileName & vbNewLine & vbNewLine & My.Resources.defaults.Mail_3
                 Else
                     ' Otherwise the extension becomes ".cryx", e.g. "a.pdf" gives "a.cryx".
-                    cryxFileName = fileInfo.Name.Replace(fileInfo.Extension, "") & ".cryx"
+                    cryxFileName = IO.Path.GetFileNameWithoutExtension(fileInfo.Name) & ".cryx"
                     tosend = My.Resources.defaults.Mail_4 & vbNewLine & cryxFileName & vbNewLine & vbNewLine & My.Resources.defaults.Mail_5
                 End If
                 Dim filePath As String = path & IO.Path.DirectorySeparatorChar & cryxFileName

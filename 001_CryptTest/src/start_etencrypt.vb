@@ -92,7 +92,7 @@ Module start_etencrypt
                         Dim usbPath As String = My.Application.CommandLineArgs(1)
                         ' Quotes are stripped before the exe name is appended. For example, an
                         ' argument of E: gives E:\etencrypt USB.exe.
-                        usbPath = usbPath.Replace("""", "") & "\etencrypt USB.exe"
+                        usbPath = usbPath.Replace("""", "") & IO.Path.DirectorySeparatorChar & "etencrypt USB.exe"
                         ' Copying onto the drive in HOMEDRIVE is refused.
                         If usbPath.StartsWith(Environ("HOMEDRIVE")) Then
                             MessageBox.Show(My.Resources.defaults.main_5)

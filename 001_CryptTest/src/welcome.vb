@@ -5,7 +5,7 @@ Public Class welcome
     Inherits Form
 
     Public Sub New()
-        Dim pasos As New Label With {.Location = New Point(20, 20), .Size = New Size(440, 250), .Font = New Font("Segoe UI", 9.75!),
+        Dim pasos As New Label With {.Location = New Point(20, 20), .Size = New Size(440, 265), .Font = New Font("Segoe UI", 9.75!),
             .Text = "Bienvenido a ET-Encrypt." & vbNewLine & vbNewLine &
                     "1. Pulse con el botón derecho sobre un archivo o una carpeta y elija """ & My.Resources.defaults.encrypt & """. Escriba la contraseña dos veces: se crea un archivo .cryx." & vbNewLine & vbNewLine &
                     "2. Para recuperarlo, elija """ & My.Resources.defaults.decrypt & """ sobre el .cryx, o ábralo con doble clic para verlo y que se vuelva a cifrar al cerrarlo." & vbNewLine & vbNewLine &
