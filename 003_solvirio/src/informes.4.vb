@@ -25,35 +25,25 @@ Partial Public Class informes
 
 #Region "Sort columns"
 
+    ' As the other lists: each click sorts by the column, in the direction shared by all lists, and flips it.
+    Private Function ordenar(Of T)(ByVal filas As List(Of T), ByVal campo As Func(Of T, String)) As List(Of T)
+        Dim ordenadas = If(sortAscending, filas.OrderBy(campo), filas.OrderByDescending(campo)).ToList
+        sortAscending = Not sortAscending
+        Return ordenadas
+    End Function
+
     Private Sub lvCifrados_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvCifrados.ColumnClick
         If encryptionReportRows Is Nothing OrElse encryptionReportRows.Count = 0 Then Exit Sub
-        Dim campo As Func(Of encryptionReportRow, String) = Nothing
-        Select Case e.Column
-            Case 0 : campo = Function(x) x.Usuario
-            Case 1 : campo = Function(x) x.Fichero
-            Case 2 : campo = Function(x) x.Equipo
-            Case 3 : campo = Function(x) x.FecIni
-        End Select
-        encryptionReportRows = If(sortAscending, encryptionReportRows.OrderBy(campo), encryptionReportRows.OrderByDescending(campo)).ToList
+        Dim campos As Func(Of encryptionReportRow, String)() = {Function(x) x.Usuario, Function(x) x.Fichero, Function(x) x.Equipo, Function(x) x.FecIni}
+        encryptionReportRows = ordenar(encryptionReportRows, campos(e.Column))
         lvCifrados.Refresh()
-        sortAscending = Not sortAscending
     End Sub
 
     Private Sub lvInternet_ColumnClick(ByVal sender As Object, ByVal e As System.Windows.Forms.ColumnClickEventArgs) Handles lvInternet.ColumnClick
         If internetReportRows Is Nothing OrElse internetReportRows.Count = 0 Then Exit Sub
-        Dim campo As Func(Of urlStruct, String) = Nothing
-        Select Case e.Column
-            Case 0 : campo = Function(x) x._url
-            Case 1 : campo = Function(x) x._host
-            Case 2 : campo = Function(x) x._referer
-            Case 3 : campo = Function(x) x._ip
-            Case 4 : campo = Function(x) x._usuario
-            Case 5 : campo = Function(x) x._equipo
-            Case 6 : campo = Function(x) x._hora
-        End Select
-        internetReportRows = If(sortAscending, internetReportRows.OrderBy(campo), internetReportRows.OrderByDescending(campo)).ToList
+        Dim campos As Func(Of urlStruct, String)() = {Function(x) x._url, Function(x) x._host, Function(x) x._referer, Function(x) x._ip, Function(x) x._usuario, Function(x) x._equipo, Function(x) x._hora}
+        internetReportRows = ordenar(internetReportRows, campos(e.Column))
         lvInternet.Refresh()
-        sortAscending = Not sortAscending
     End Sub
 
 #End Region
