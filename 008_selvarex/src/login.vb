@@ -256,6 +256,7 @@ Public Class login
             Else
                 Me.selectedUser.password = pass1
                 Me.brain.addUser(Me.selectedUser)
+                sender.Close()
 
                 ' comprobar permiso
                 If Me.permission = DAL.DAL.applicationPermissionForUser.userDenied Then
@@ -282,6 +283,7 @@ Public Class login
                 Me.selectedUser.password = pass1
                 Me.selectedUser.CaducidadPassword = Me.selectedUser.CaducidadPassword.AddYears(1)
                 Me.brain.addUser(Me.selectedUser)
+                sender.Close()
 
                 delegateObj.didSuccessLogin(Me.application, Me.selectedUser, Me.PID, Me)
 
