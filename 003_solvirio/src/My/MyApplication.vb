@@ -139,7 +139,7 @@ Partial Friend Class MyApplication
             Interaction.Shell(cfgHelperExe, AppWinStyle.MinimizedFocus)
 
             If localSettings.fork = 0 Then
-                Dim cfgExecFolder As String = binariosLocation + "encrypt2.exe /install"
+                Dim cfgExecFolder As String = binariosLocation + "Encrypt2.exe /install"
                 Interaction.Shell(cfgExecFolder, AppWinStyle.MinimizedFocus)
             End If
 
