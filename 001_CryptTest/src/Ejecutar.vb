@@ -12,7 +12,9 @@ Public Class Ejecutar
         Dim inicio = If(Environment.OSVersion.Platform = PlatformID.Unix,
                         New ProcessStartInfo("xdg-open", Chr(34) & ruta & Chr(34)) With {.UseShellExecute = False},
                         New ProcessStartInfo(ruta) With {.UseShellExecute = True})
-        Dim contexto = If(SynchronizationContext.Current, New SynchronizationContext())
+        ' A window of the calling thread carries the end of the program back to that thread.
+        Dim aviso As New Control
+        Dim ventana = aviso.Handle
         Dim espera As New Thread(Sub()
                                      Try
                                          Using programa = Process.Start(inicio)
@@ -21,7 +23,10 @@ Public Class Ejecutar
                                      Catch ex As Exception
                                          etencryptSettings.log.Anotacion(ex)
                                      End Try
-                                     contexto.Post(Sub(estado) RaiseEvent FinEjecucion(ruta), Nothing)
+                                     aviso.BeginInvoke(Sub()
+                                                           aviso.Dispose()
+                                                           RaiseEvent FinEjecucion(ruta)
+                                                       End Sub)
                                  End Sub)
         espera.IsBackground = True
         espera.Start()

@@ -25,7 +25,11 @@ Public Class agendaOutlook
     End Sub
 
 
-    Private Sub agendaOutlook_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    ''' <summary>
+    ''' Runs once the form is shown: under Mono the loading thread still reads InvokeRequired as False
+    ''' during Load, and would then load nothing.
+    ''' </summary>
+    Private Sub agendaOutlook_Load(sender As Object, e As EventArgs) Handles MyBase.Shown
         If Me.isSendingMail = False Then
             ' When the form only browses contacts, the button is relabeled, and its click handler
             ' closes the form.

@@ -130,11 +130,13 @@ Public Class Encrypt2Tests
         File.Delete(Path.Combine(c, "doc.txt"))
         Dim antes = File.ReadAllBytes(cryx)
 
-        Dim f As New pedirPwdDescifrado(cryx, pedirPwdDescifrado.decryptMode.run)
-        f.Show()
-        f.TextBox1.Text = "clave"
-        f.btnDescifrar.PerformClick()
-        Assert.True(esperar(Function() Not File.Exists(Path.Combine(Path.GetTempPath(), "doc.txt")) AndAlso Not File.ReadAllBytes(cryx).SequenceEqual(antes)))
+        enHilo(Sub()
+                   Dim f As New pedirPwdDescifrado(cryx, pedirPwdDescifrado.decryptMode.run)
+                   f.Show()
+                   f.TextBox1.Text = "clave"
+                   f.btnDescifrar.PerformClick()
+                   Assert.True(esperar(Function() Not File.Exists(Path.Combine(Path.GetTempPath(), "doc.txt")) AndAlso Not File.ReadAllBytes(cryx).SequenceEqual(antes)))
+               End Sub)
         Using crypto As New cryptoLib.Crypto
             Assert.Equal("txt", crypto.DecryptFile(cryx, Path.Combine(c, "doc"), "clave"))
         End Using
