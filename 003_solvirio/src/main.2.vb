@@ -129,12 +129,14 @@ Partial Public Class main
 
     ' As in the public users form: "+" adds and "-" removes in the list of the open tab.
     Private Sub main_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyUp
-        If TabControl.SelectedTab Is TabAplicaciones Then
-            If e.KeyCode = Keys.Add Then
-                tsmiEscribirManual_Click(Me, Nothing)
-            ElseIf e.KeyCode = Keys.Subtract Then
-                tsbEliminar_Click(Me, Nothing)
-            End If
+        If e.KeyCode = Keys.Add Then
+            If TabControl.SelectedTab Is TabAplicaciones Then tsmiEscribirManual_Click(Me, Nothing)
+            If TabControl.SelectedTab Is TabFicheros Then EscribirManualmenteLaRutaDeLaCarpetaToolStripMenuItem_Click(Me, Nothing)
+            If TabControl.SelectedTab Is TabInternet Then tsbAñadirPaginaRestringida_Click(Me, Nothing)
+        ElseIf e.KeyCode = Keys.Subtract Then
+            If TabControl.SelectedTab Is TabAplicaciones Then tsbEliminar_Click(Me, Nothing)
+            If TabControl.SelectedTab Is TabFicheros Then tsbEliminarCarpeta_Click(Me, Nothing)
+            If TabControl.SelectedTab Is TabInternet Then tsbEliminarPaginaRestringida_Click(Me, Nothing)
         End If
     End Sub
 #End Region
