@@ -334,13 +334,13 @@ Public Class clsZip
 
     ''' <summary>
     ''' Resolves both paths with GetFullPath so ".." segments count, then requires the target to
-    ''' start with the base plus a backslash. E.g. base "C:\out\" rejects "..\x" and also
+    ''' start with the base plus the platform's separator. E.g. base "C:\out\" rejects "..\x" and also
     ''' "C:\out2\x". A rooted EntryName replaces Folder in Combine and is judged as given.
     ''' </summary>
     Private Shared Function IsInsideFolder(ByVal Folder As String, ByVal EntryName As String) As Boolean
         Dim BasePath As String = System.IO.Path.GetFullPath(Folder)
-        If Not BasePath.EndsWith("\") Then
-            BasePath += "\"
+        If Not BasePath.EndsWith(System.IO.Path.DirectorySeparatorChar) Then
+            BasePath += System.IO.Path.DirectorySeparatorChar
         End If
         Dim TargetPath As String = System.IO.Path.GetFullPath(System.IO.Path.Combine(Folder, EntryName))
         Return TargetPath.StartsWith(BasePath, StringComparison.OrdinalIgnoreCase)

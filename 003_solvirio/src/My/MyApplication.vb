@@ -228,7 +228,7 @@ Partial Friend Class MyApplication
                 If e.CommandLine.Count > 1 Then
                     Dim argument2 As String = e.CommandLine(1)
                     Dim import As New import(argument2)
-                    import.delegateObj = My.Application.MainForm 'SI EL PROGRAMA ESTÁ CORRIENDO, PASAR AL DE IMPORTAR EL NUEVO FICHERO PARA QUE LO CONTROLE
+                    import.delegateObj = My.Application.OpenForms.OfType(Of import.importDelegate)().FirstOrDefault() 'SI EL PROGRAMA ESTÁ CORRIENDO, PASAR AL DE IMPORTAR EL NUEVO FICHERO PARA QUE LO CONTROLE
                     import.ShowDialog()
                     Return
                 End If
