@@ -64,7 +64,7 @@ Public Class solvirioTests
         localSettings.lastProgramVersion = New Version(1, 0, 0, 0)
         Dim carpeta = Path.Combine(Path.GetTempPath(), "solvirioTests" & Guid.NewGuid().ToString("N")) & "/"
         Directory.CreateDirectory(carpeta)
-        For Each programa In {"selvaRex.exe", "encrypt2.exe"} ' the helper and the encryption tool it starts
+        For Each programa In {"selvaRex.exe", "Encrypt2.exe"} ' the helper and the encryption tool it starts
             File.WriteAllText(carpeta & programa, "#!/bin/sh" & vbLf)
             Process.Start("chmod", "+x " & carpeta & programa).WaitForExit()
         Next
