@@ -20,7 +20,7 @@ Public Class configurador
     Private Sub btnVerComoFunciona_Click(sender As System.Object, e As System.EventArgs) Handles btnVerComoFunciona.Click
         ' The executable is resolved against the application's own folder, not the working
         ' directory.
-        Process.Start(My.Application.Info.DirectoryPath & "\Encrypt2.exe", "/welcome")
+        Process.Start(IO.Path.Combine(My.Application.Info.DirectoryPath, "Encrypt2.exe"), "/welcome")
     End Sub
 
     Private Sub lnkDestinatarios_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkDestinatarios.LinkClicked
