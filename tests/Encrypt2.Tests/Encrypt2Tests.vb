@@ -93,11 +93,11 @@ Public Class Encrypt2Tests
         Dim datos(300000) As Byte
         Call New Random(4).NextBytes(datos)
         File.WriteAllBytes(Path.Combine(c, "foto.jpg"), datos)
-        Directory.CreateDirectory(Path.Combine(c, "sub"))
-        File.WriteAllText(Path.Combine(c, "sub", "LEEME"), "sin extensión")
+        Directory.CreateDirectory(Path.Combine(c, "sub.d"))
+        File.WriteAllText(Path.Combine(c, "sub.d", "LEEME"), "sin extensión")
         cifrado(Path.Combine(c, "foto.jpg"), Path.Combine(c, "foto.cryx"), "clave")
-        cifrado(Path.Combine(c, "sub", "LEEME"), Path.Combine(c, "sub", "LEEME.cryx"), "clave")
-        File.Delete(Path.Combine(c, "foto.jpg")) : File.Delete(Path.Combine(c, "sub", "LEEME"))
+        cifrado(Path.Combine(c, "sub.d", "LEEME"), Path.Combine(c, "sub.d", "LEEME.cryx"), "clave")
+        File.Delete(Path.Combine(c, "foto.jpg")) : File.Delete(Path.Combine(c, "sub.d", "LEEME"))
 
         enHilo(Sub()
         Dim mal As New pedirPwdDescifrado(Path.Combine(c, "foto.cryx"), pedirPwdDescifrado.decryptMode.decrypt)
@@ -114,7 +114,7 @@ Public Class Encrypt2Tests
         cerrando(Sub() f.btnDescifrar.PerformClick(), Function(d) TypeOf d Is Progreso AndAlso DirectCast(d, Progreso).numberOfProcessedFiles = 2)
         End Sub)
         Assert.Equal(datos, File.ReadAllBytes(Path.Combine(c, "foto.jpg")))
-        Assert.Equal("sin extensión", File.ReadAllText(Path.Combine(c, "sub", "LEEME")))
+        Assert.Equal("sin extensión", File.ReadAllText(Path.Combine(c, "sub.d", "LEEME")))
         Assert.Empty(Directory.GetFiles(c, "*.cryx", SearchOption.AllDirectories))
     End Sub
 

@@ -272,8 +272,9 @@ Namespace cryptoLib
             Dim cifradoAntiguo As Boolean = etencryptSettings.localSettings.cifradoAntiguo
 #End If
 
-            If inFile.Contains(".") Then
-                extensionFile = inFile.Substring(inFile.LastIndexOf(".") + 1)
+            ' The extension of the file's name only: a dot in a folder name is not one.
+            If Path.GetExtension(inFile) <> "" Then
+                extensionFile = Path.GetExtension(inFile).Substring(1)
 
             Else
                 extensionFile = ""
