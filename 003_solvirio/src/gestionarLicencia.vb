@@ -44,9 +44,10 @@ Public Class gestionarLicencia
     End Sub
 
     Private Sub loadListViews()
-        ' Clearing the caches makes the next read of each list fetch it again from brain. The
-        ' ignored list is cleared past its setter, which would store Nothing as the ignored list.
-        _listOfIgnored = Nothing
+        ' Assigning Nothing goes through the setters. The next read of each list fetches it again
+        ' from brain. For listOfIgnored it also writes Nothing to the ignored list in
+        ' remoteSettings.
+        listOfIgnored = Nothing
         listOfLicenced = Nothing
         lvEquiposLicenciados.Items.Clear()
         lvEquiposIgnorados.Items.Clear()

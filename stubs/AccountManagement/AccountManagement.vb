@@ -140,7 +140,7 @@ Namespace Global.System.DirectoryServices.AccountManagement
 
         Private Shared Function load(ByVal context As PrincipalContext, ByVal nombre As String, ByVal k As RegistryKey) As UserPrincipal
             Dim u As New UserPrincipal(context)
-            u.Name = nombre
+            u.Name = CStr(k.GetValue("Name", nombre)) ' the file registry keeps key names in lower case
             u.Sid = New SecurityIdentifier(CStr(k.GetValue("Sid")))
             u.Enabled = CInt(k.GetValue("Enabled", 1)) = 1
             u.PasswordNeverExpires = CInt(k.GetValue("PasswordNeverExpires", 0)) = 1
@@ -182,6 +182,7 @@ Namespace Global.System.DirectoryServices.AccountManagement
                 Sid = New SecurityIdentifier("S-1-5-21-1004336348-1177238915-682003330-" & siguiente)
             End If
             Using k As RegistryKey = Registry.LocalMachine.CreateSubKey(keyPath)
+                k.SetValue("Name", Name)
                 k.SetValue("Sid", Sid.ToString())
                 k.SetValue("Enabled", If(Enabled.GetValueOrDefault(True), 1, 0))
                 k.SetValue("PasswordNeverExpires", If(PasswordNeverExpires, 1, 0))
