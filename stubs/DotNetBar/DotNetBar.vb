@@ -153,7 +153,7 @@ Namespace DevComponents.DotNetBar.Controls
     Public Class WarningBox
         Inherits Panel
         Private ReadOnly label As New Label With {.Dock = DockStyle.Fill, .TextAlign = ContentAlignment.MiddleLeft}
-        Private ReadOnly options As New LinkLabel With {.Dock = DockStyle.Right, .AutoSize = True, .TextAlign = ContentAlignment.MiddleRight}
+        Private ReadOnly options As New LinkLabel With {.AutoSize = True}
         Private ReadOnly closeButton As New Button With {.Dock = DockStyle.Right, .Width = 24, .Text = "x", .FlatStyle = FlatStyle.Flat}
 
         Public Event OptionsClick(ByVal sender As Object, ByVal e As EventArgs)
@@ -164,6 +164,13 @@ Namespace DevComponents.DotNetBar.Controls
             Controls.Add(closeButton)
             AddHandler options.LinkClicked, Sub() RaiseEvent OptionsClick(Me, EventArgs.Empty)
             AddHandler closeButton.Click, Sub() Visible = False
+        End Sub
+
+        ' The options link sits at the right, centred, left of the close button.
+        Protected Overrides Sub OnLayout(ByVal e As LayoutEventArgs)
+            MyBase.OnLayout(e)
+            options.Location = New Point(If(closeButton.Visible, closeButton.Left, Width) - options.Width - 5, (Height - options.Height) \ 2)
+            options.BringToFront()
         End Sub
 
         <Browsable(True)>
