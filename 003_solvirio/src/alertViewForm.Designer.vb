@@ -31,7 +31,7 @@ Partial Class alertViewForm
         '
         'btnCancel
         '
-        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnCancel.Location = New System.Drawing.Point(214, 8)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(120, 23)
@@ -41,7 +41,7 @@ Partial Class alertViewForm
         '
         'btnAccept
         '
-        Me.btnAccept.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.btnAccept.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnAccept.Location = New System.Drawing.Point(86, 8)
         Me.btnAccept.Name = "btnAccept"
         Me.btnAccept.Size = New System.Drawing.Size(122, 23)

@@ -18,7 +18,7 @@ Public Class uninstallActions
             Dim tryingToUninstalInt = CInt(tryingToUninstal)
             If tryingToUninstalInt > 3 Then
                 If solvirioSettings.localSettings.connectionString <> "" Then
-                    currentPassword = connection.getConfigValue(DAL.DAL.configValue.passwordValue)
+                    currentPassword = connection.getConfigValue(DAL.DAL.configValue.AdminPass)
                     alertRequestPassword = new alertViewForm(My.Resources.defaults.alert1_1, My.Resources.defaults.alert1_2 & vbNewLine & _
           My.Resources.defaults.alert1_3, My.Resources.defaults.alert1_4, _
           My.Resources.defaults.alert1_5, {My.Resources.defaults.alert1_6})
@@ -101,7 +101,7 @@ Public Class uninstallActions
             Next
 
 
-            For Each dir In IO.Directory.GetDirectories(currentProgramDir)
+            For Each dir As String In IO.Directory.GetDirectories(currentProgramDir)
                 If IO.Directory.Exists(dir) Then
                     Try
                         IO.Directory.Delete(dir, True)
@@ -215,6 +215,7 @@ Public Class uninstallActions
             Catch ex As Exception
 
             End Try
+            sender.Close()
 
 
         ElseIf sender.Equals(alertRequestPassword) Then
@@ -224,6 +225,7 @@ Public Class uninstallActions
             Else
                 MessageBox.Show(My.Resources.defaults.msg2)
                 sender.DialogResult = System.Windows.Forms.DialogResult.None
+                sender.alreadyClosed = False
                 numIntentos += 1
                 If numIntentos >= maxIntentosContraseña Then
                     MessageBox.Show(My.Resources.defaults.msg1)

@@ -5,8 +5,9 @@ Public Class installActionsTests
         Return p.ExitCode
     End Function
 
-    Private Shared Function servicios() As String
-        Dim f = If(Environment.GetEnvironmentVariable("SC_STATE"), "/etc/mono/registry/sc-services")
+    ''' <summary>What the sc stand-in keeps of a service (Mono's registry, as Windows' Services key), or "".</summary>
+    Friend Shared Function servicio(ByVal nombre As String) As String
+        Dim f = "/etc/mono/registry/LocalMachine/system/currentcontrolset/services/" & nombre.ToLower & "/values.xml"
         Return If(File.Exists(f), File.ReadAllText(f), "")
     End Function
 
@@ -19,7 +20,7 @@ Public Class installActionsTests
 
         ejecutar("solvirioinstallactions.exe", "/dir=""" & carpeta & """", carpeta)
 
-        Assert.Matches("(?im)^CLOPDStart RUNNING auto .*solvirioStarter\.exe", servicios())
+        Assert.Matches("(?s)Status""\ntype=""int"">4<.*Start""\ntype=""int"">2<.*solvirioStarter\.exe", servicio("CLOPDStart"))
         Assert.Equal("PC1\SQLEXPRESS", localSettings.datosconexion_nombreServidor)
         Assert.Equal("Autenticación de SQL Server", localSettings.datosconexion_modoAutenticacion)
         Assert.Equal("Server=PC1\SQLEXPRESS;Uid=sa;Pwd=clave;initial catalog=SolviRioDB", localSettings.connectionString)
