@@ -33,7 +33,7 @@ Public Class uninstallActions
 
         'Cerrar procesos que interfieren con la instalación:
         For Each app As String In appsToStop
-            For Each prs In Process.GetProcessesByName(app)
+            For Each prs In procesos.getProcessesByProgramName(app)
                 prs.Kill()
             Next
         Next

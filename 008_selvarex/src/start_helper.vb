@@ -24,7 +24,7 @@ Module start_helper
         My.User.InitializeWithWindowsUser()
         'Si hay otra instance de helper killme
         Dim runningInstances As Integer = 0
-        For Each proceso As Process In getProcessesByProgramName("selvaRex")
+        For Each proceso As Process In procesos.getProcessesByProgramName("selvaRex")
             ' The count includes this process itself, so a value above 1 means another copy is
             ' running for the same user.
             If getProcessOwner(proceso.Id) = My.User.Name Then runningInstances += 1
@@ -43,7 +43,7 @@ Module start_helper
         End If
         'end of montar lista usuarios
         Dim isNotifyIconRunning As Boolean = False
-        For Each proceso As Process In getProcessesByProgramName("obvaVio")
+        For Each proceso As Process In procesos.getProcessesByProgramName("obvaVio")
             If getProcessOwner(proceso.Id) = My.User.Name Then
                 isNotifyIconRunning = True
                 Exit For
@@ -74,22 +74,6 @@ Module start_helper
         AddHandler timerShort.Tick, AddressOf helper.timerShortTick
         timerShort.Start()
     End Sub
-
-    ''' <summary>
-    ''' The processes of the program name.exe. Under Mono a program runs as "mono name.exe", so its
-    ''' process name is mono's and the program is read from its command line.
-    ''' </summary>
-    Function getProcessesByProgramName(ByVal name As String) As List(Of Process)
-        Dim procesos As New List(Of Process)(Process.GetProcessesByName(name))
-        For Each proceso As Process In Process.GetProcesses()
-            Try
-                Dim commandLine() As String = IO.File.ReadAllText("/proc/" & proceso.Id & "/cmdline").Split(ChrW(0))
-                If commandLine.Length > 1 AndAlso IO.Path.GetFileName(commandLine(1)) = name & ".exe" AndAlso Not procesos.Exists(Function(p) p.Id = proceso.Id) Then procesos.Add(proceso)
-            Catch ex As Exception
-            End Try
-        Next
-        Return procesos
-    End Function
 
     Function getProcessOwner(ByVal procId As String) As String
         Try

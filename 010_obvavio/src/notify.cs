@@ -161,7 +161,7 @@ namespace obvavio
 				try
 				{
 					bool isRunning = false;
-					Process[] processList = this.getProcessesByProgramName("selvaRex");
+					Process[] processList = solvirioSettings.procesos.getProcessesByProgramName("selvaRex").ToArray();
 					Process process = default(Process);
 					foreach (Process process_loopVariable in processList)
 					{
@@ -192,30 +192,6 @@ namespace obvavio
 			}
 		}
 		
-		/// <summary>
-		/// The processes of the program name.exe. Under Mono a program runs as "mono name.exe", so
-		/// its process name is mono's and the program is read from its command line.
-		/// </summary>
-		private Process[] getProcessesByProgramName(string name)
-		{
-			var processList = new System.Collections.Generic.List<Process>(Process.GetProcessesByName(name));
-			foreach (Process process in Process.GetProcesses())
-			{
-				try
-				{
-					string[] commandLine = System.IO.File.ReadAllText("/proc/" + process.Id + "/cmdline").Split('\0');
-					if (commandLine.Length > 1 && System.IO.Path.GetFileName(commandLine[1]) == name + ".exe")
-					{
-						processList.Add(process);
-					}
-				}
-				catch (Exception ex)
-				{
-					
-				}
-			}
-			return processList.ToArray();
-		}
 		
 		public string getProcessOwner(string procId)
 		{

@@ -77,9 +77,15 @@ Public Class uninstallTests
     End Sub
 
     <Fact>
-    Public Sub N1_rightPasswordRemovesServicesRegistrySettingsFilesAndAsksForTheDatabase()
+    Public Sub N1_rightPasswordStopsTheProgramsAndRemovesServicesRegistrySettingsFilesAndAsksForTheDatabase()
+        ' A running selvaRex.exe (any long-running program under that name).
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "gartenexStandIn.exe"), programa & "selvaRex.exe", True)
+        Dim ayudante = Process.Start(New ProcessStartInfo("mono", """" & programa & "selvaRex.exe"" http://localhost:8799/ " & programa & "sub") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        ayudante.StandardOutput.ReadLine()
+
         Dim codigo = desinstalar("clave", "", "Eliminar base de datos")
         Assert.Equal(0, codigo)
+        Assert.True(ayudante.HasExited)
         Assert.Empty(Directory.GetFileSystemEntries(programa))
         ' Mono keeps the registry as files and caches it per process: read what the uninstaller left.
         Assert.DoesNotContain("ET-Seguridad helper", File.ReadAllText("/etc/mono/registry/LocalMachine/" & RUN.ToLower.Replace("\", "/") & "/values.xml"))
