@@ -10,27 +10,8 @@ Module standIn
     ReadOnly solvonia As XNamespace = "http://solvonia.net/"
 
     Sub Main(ByVal args As String())
-        Dim listener As New HttpListener()
-        listener.Prefixes.Add(If(args.Length > 0, args(0), "http://localhost:8735/"))
-        listener.Start()
-        Console.WriteLine("listening")
-        Do
-            Dim ctx = listener.GetContext()
-            Try
-                Dim peticion = XDocument.Load(ctx.Request.InputStream).Root.Descendants().First(Function(e) e.Name.LocalName = "Body").Elements().First()
-                Dim v = peticion.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
-                Dim sobre = New XElement(XNamespace.Get("http://schemas.xmlsoap.org/soap/envelope/") + "Envelope",
-                    New XElement(XNamespace.Get("http://schemas.xmlsoap.org/soap/envelope/") + "Body",
-                        New XElement(solvonia + (peticion.Name.LocalName & "Response"),
-                            New XElement(solvonia + (peticion.Name.LocalName & "Result"), rechazo(peticion.Name.LocalName, v)))))
-                Dim bytes = Text.Encoding.UTF8.GetBytes(sobre.ToString(SaveOptions.DisableFormatting))
-                ctx.Response.ContentType = "text/xml; charset=utf-8"
-                ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
-            Catch ex As Exception
-                ctx.Response.StatusCode = 500
-            End Try
-            ctx.Response.Close()
-        Loop
+        soapServer.servir(If(args.Length > 0, args(0), "http://localhost:8735/"),
+            Function(peticion) New XElement(solvonia + (peticion.Name.LocalName & "Result"), rechazo(peticion.Name.LocalName, valores(peticion))))
     End Sub
 
     Function rechazo(ByVal operacion As String, ByVal v As Dictionary(Of String, String)) As String

@@ -9,29 +9,13 @@ Module standIn
     Dim carpeta As String
 
     Sub Main(ByVal args As String())
-        Dim listener As New HttpListener()
-        listener.Prefixes.Add(If(args.Length > 0, args(0), "http://localhost:8733/"))
         carpeta = IO.Path.GetFullPath(If(args.Length > 1, args(1), "solvirioreports"))
         IO.Directory.CreateDirectory(carpeta)
-        listener.Start()
-        Console.WriteLine("listening")
-        Do
-            Dim ctx = listener.GetContext()
-            Try
-                Dim peticion = XDocument.Load(ctx.Request.InputStream).Root.Descendants().First(Function(e) e.Name.LocalName = "Body").Elements().First()
-                Dim valores = peticion.Elements().ToDictionary(Function(e) e.Name.LocalName, Function(e) e.Value)
-                Dim resultado = responder(peticion.Name.LocalName, valores)
-                Dim respuesta As New XElement(tempuri + (peticion.Name.LocalName & "Response"))
-                If resultado IsNot Nothing Then respuesta.Add(New XElement(tempuri + (peticion.Name.LocalName & "Result"), resultado))
-                Dim sobre = New XElement(XNamespace.Get("http://schemas.xmlsoap.org/soap/envelope/") + "Envelope", New XElement(XNamespace.Get("http://schemas.xmlsoap.org/soap/envelope/") + "Body", respuesta))
-                Dim bytes = Text.Encoding.UTF8.GetBytes(sobre.ToString(SaveOptions.DisableFormatting))
-                ctx.Response.ContentType = "text/xml; charset=utf-8"
-                ctx.Response.OutputStream.Write(bytes, 0, bytes.Length)
-            Catch ex As Exception
-                ctx.Response.StatusCode = 500
-            End Try
-            ctx.Response.Close()
-        Loop
+        soapServer.servir(If(args.Length > 0, args(0), "http://localhost:8733/"),
+            Function(peticion)
+                Dim resultado = responder(peticion.Name.LocalName, valores(peticion))
+                Return If(resultado Is Nothing, Nothing, New XElement(tempuri + (peticion.Name.LocalName & "Result"), resultado))
+            End Function)
     End Sub
 
     Function responder(ByVal operacion As String, ByVal v As Dictionary(Of String, String)) As Object
