@@ -13,18 +13,13 @@ Public Class informesTests
     Private ReadOnly db As DAL.DAL
 
     Sub New()
-        File.Delete(localSettings.sqlLiteDatabasePath)
-        File.Delete(localSettings.sqlLiteInternetDatabasePath)
-        Assert.True(New sqlLiteDAL().createDatabase("", "", "admin", False))
-        localSettings.connectionString = "Data Source=" & localSettings.sqlLiteDatabasePath
+        baseDeDatosNueva()
         localSettings.internetConnectionString = "Data Source=" & localSettings.sqlLiteInternetDatabasePath
         db = DAL.DAL.defaultConnection()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
-        Next
+        cerrarVentanas()
     End Sub
 
     ''' <summary>

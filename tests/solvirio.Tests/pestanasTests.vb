@@ -13,10 +13,7 @@ Public Class pestanasTests
     Private ReadOnly db As DAL.DAL
 
     Sub New()
-        File.Delete(localSettings.sqlLiteDatabasePath)
-        File.Delete(localSettings.sqlLiteInternetDatabasePath)
-        Assert.True(New sqlLiteDAL().createDatabase("", "", "admin", False))
-        localSettings.connectionString = "Data Source=" & localSettings.sqlLiteDatabasePath
+        baseDeDatosNueva()
         db = DAL.DAL.defaultConnection()
         ' Windows names the user's home drive and folder; the usual folders are written with them.
         Environment.SetEnvironmentVariable("HOMEDRIVE", "/")
@@ -24,9 +21,7 @@ Public Class pestanasTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
-        Next
+        cerrarVentanas()
     End Sub
 
     ''' <summary>

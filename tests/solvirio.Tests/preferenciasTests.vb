@@ -17,22 +17,12 @@ Public Class preferenciasTests
     Private WithEvents cerrador As New Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
 
     Sub New()
-        baseDeDatos()
+        baseDeDatosNueva()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
         cerrador.Dispose()
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
-        Next
-    End Sub
-
-    ''' <summary>A new, empty database, as login creates it.</summary>
-    Private Sub baseDeDatos()
-        File.Delete(localSettings.sqlLiteDatabasePath)
-        File.Delete(localSettings.sqlLiteInternetDatabasePath)
-        Assert.True(New DAL.sqlLiteDAL().createDatabase("", "", "admin", False))
-        localSettings.connectionString = "Data Source=" & localSettings.sqlLiteDatabasePath
+        cerrarVentanas()
     End Sub
 
     ' Closes each message box the forms show (it runs inside their modal loop) and counts them.
@@ -46,15 +36,6 @@ Public Class preferenciasTests
     Private Sub aplicacion(ByVal nombre As String)
         DAL.DAL.defaultConnection().AddAplication(New List(Of DAL.aplicacion) From {New DAL.aplicacion(nombre, equipo, 1, True)})
     End Sub
-
-    Private Shared Function esperar(ByVal condicion As Func(Of Boolean)) As Boolean
-        Dim fin = Now.AddSeconds(30)
-        Do Until condicion() OrElse Now > fin
-            Application.DoEvents()
-            Thread.Sleep(50)
-        Loop
-        Return condicion()
-    End Function
 
     Public Function beforeChangeUICulture() As Object Implements preferencias.uiCultureChangeDelegate.beforeChangeUICulture
         cambiosDeIdioma.Add("antes " & remoteSettings.currentUICultureString(equipo))
@@ -113,7 +94,7 @@ Public Class preferenciasTests
         Dim seg = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".seg")
         Call New exportToFileBrain(equipo).export(seg)
 
-        baseDeDatos()
+        baseDeDatosNueva()
         Dim f As New import(seg)
         f.Show()
         f.cbList.SetItemChecked(0, True) ' applications

@@ -19,9 +19,7 @@ Public Class solvirioTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each f In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
-        Next
+        cerrarVentanas()
     End Sub
 
     ''' <summary>The database that login leaves behind: created with the program password "admin".</summary>
@@ -29,18 +27,8 @@ Public Class solvirioTests
         Dim licencia = localSettings.licenceInfo ' the demo starts now, as Startup sets it before a database is configured
         licencia.fechaInicioDemo = Now
         localSettings.licenceInfo = licencia
-        Assert.True(New DAL.sqlLiteDAL().createDatabase("", "", "admin", False))
-        localSettings.connectionString = "Data Source=" & localSettings.sqlLiteDatabasePath
+        baseDeDatosNueva()
     End Sub
-
-    Private Shared Function esperar(ByVal condicion As Func(Of Boolean)) As Boolean
-        Dim fin = Now.AddSeconds(30)
-        Do Until condicion() OrElse Now > fin
-            Application.DoEvents()
-            Thread.Sleep(50)
-        Loop
-        Return condicion()
-    End Function
 
     Private Shared Function sc(ByVal argumentos As String) As String
         Dim p = Process.Start(New ProcessStartInfo(raiz & "stubs/bin/sc", argumentos) With {.UseShellExecute = False, .RedirectStandardOutput = True})
