@@ -1,4 +1,5 @@
 Imports System.Threading
+Imports System.Windows.Forms.DataVisualization.Charting
 Imports DAL
 Imports defaults = solvirio.My.Resources.defaults
 
@@ -127,6 +128,22 @@ Public Class informesTests
         Assert.StartsWith(defaults.main_reports24 & " juegos.example.net", avisos.Single())
         Assert.Contains("juegos.example.net", fenviRia.remoteSettings.listOfForbiddenURLs("PC2"))
         Assert.True(fenviRia.remoteSettings.forbidAccessToSomeInternetWebsites("PC2", "Everyone"))
+    End Sub
+
+    <Fact>
+    Public Sub S11_chartsHoldOnePointPerApplicationOrHostWithItsCount()
+        accesos()
+        db.addNewApplicationAccess("excel.exe", "ana", equipo, 14, True)
+        Dim f As New informes
+        f.Show()
+        f.PieToolStripMenuItem.PerformClick()
+        f.ToolStripMenuItem2.PerformClick()
+        Dim series = Application.OpenForms.OfType(Of plot).Select(Function(g) g.Controls.OfType(Of Chart).Single().Series.Single()).ToList()
+        Dim puntos = Function(s As Series) s.Points.Select(Function(p) p.AxisLabel & " " & p.YValues(0)).OrderBy(Function(t) t)
+        Assert.Equal(SeriesChartType.Pie, series(0).ChartType)
+        Assert.Equal({"contaplus.exe 1", "excel.exe 2", "winword.exe 1"}, puntos(series(0)))
+        Assert.Equal(SeriesChartType.Bar, series(1).ChartType)
+        Assert.Equal({"juegos.example.net 1", "www.example.com 1"}, puntos(series(1)))
     End Sub
 
     <Fact>
