@@ -140,7 +140,7 @@ Module start_installactions
             End If
 
             If (createDesktopShortcut Or createEncryptDesktopShortcut) Then
-                Dim instalilyRoot = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().CodeBase).Replace("file:\", "") + "\"
+                Dim instalilyRoot = My.Application.Info.DirectoryPath + "\"
                 Dim solviRioSourceShortcut = instalilyRoot + "ET-Seguridad.lnk"
                 Dim etEncryptSourceShortcut = instalilyRoot + "ET-Encrypt.lnk"
 

@@ -176,7 +176,7 @@ Partial Friend Class MyApplication
             Dim preferencias As New preferenciasBrain 'CREAR OBJETO DONDE ESTAN LAS PREFERENCIAS DEL CLIENTE LEÍDAS DESDE REGISTRO
             Dim lprefereneces As solvirioSettings.programOptions = preferencias.getPreferences
             lprefereneces.mostrarAvisoLOPD = (argument2.ToLower = "true")
-            preferencias.updateLocalPreferencesOnly(preferencias.getPreferences) 'ACTUALIZAR REGISTRO (PERO NO LA BASE DE DATOS PORQUE NO SE SABE AÚN SI HAY CONEXION, Y SE CORRE EL RIESGO DE QUE SOBREESCRIBA LO QUE HAY ACTUALMENTE)
+            preferencias.updateLocalPreferencesOnly(lprefereneces) 'ACTUALIZAR REGISTRO (PERO NO LA BASE DE DATOS PORQUE NO SE SABE AÚN SI HAY CONEXION, Y SE CORRE EL RIESGO DE QUE SOBREESCRIBA LO QUE HAY ACTUALMENTE)
 
             Dim maini As New main
             maini.initializeActions()
