@@ -45,15 +45,15 @@ Public Class oldInformesBrain
 
 
     Function getApplicationReportDataTable(Optional ByVal userFilter As String = "", Optional ByVal processFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal startDateFrom As Date = Nothing, Optional ByVal startDateTo As Date = Nothing) As DataTable
-        Return connection.getApplicationReportDT(userFilter, processFilter, pcFilter, startDateFrom, startDateTo)
+        Return connection.getOldApplicationReportDT(userFilter, processFilter, pcFilter, startDateFrom, startDateTo)
     End Function
     Function getEncryptionReportDataTable(Optional ByVal userFilter As String = "", Optional ByVal fileFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal startDateFrom As Date = Nothing, Optional ByVal startDateTo As Date = Nothing) As DataTable
-        Return connection.getEncryptionReportDT(userFilter, fileFilter, pcFilter, startDateFrom, startDateTo)
+        Return connection.getOldEncryptionReportDT(userFilter, fileFilter, pcFilter, startDateFrom, startDateTo)
     End Function
     Function getFileReportDataTable(Optional ByVal nameFilter As String = "", Optional ByVal dateFilterFrom As Date = Nothing, Optional ByVal dateFilterTo As Date = Nothing, Optional ByVal typeFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal pcAccessedFilter As String = "", Optional ByVal programUsedFilter As String = "") As DataTable
         ' The user filter is always passed as an empty string, so this table is never narrowed by
         ' user.
-        Return connection.getFileReportDT(nameFilter, dateFilterFrom, dateFilterTo, typeFilter, pcFilter, pcAccessedFilter, programUsedFilter, "")
+        Return connection.getOldFileReportDT(nameFilter, dateFilterFrom, dateFilterTo, typeFilter, pcFilter, pcAccessedFilter, programUsedFilter, "")
     End Function
     Function getInternetReportDataTable(Optional ByVal url As String = "", Optional ByVal host As String = "", Optional ByVal referer As String = "", Optional ByVal ip As String = "", Optional ByVal usuario As String = "", Optional ByVal equipo As String = "", Optional ByVal tipoUsuario As String = "", Optional ByVal fechaDesde As Date = Nothing, Optional ByVal fechaHasta As Date = Nothing) As DataTable
         Return connection.getInternetReportDT(url, host, referer, ip, usuario, equipo, tipoUsuario, fechaDesde, fechaHasta)

@@ -130,7 +130,7 @@ Public Class informesTests
     End Sub
 
     <Fact>
-    Public Sub S12_oldReportsAskForTheOldDatabaseAndStayOpenWithoutIt()
+    Public Sub S12_oldReportsAskForTheOldDatabaseAndNeitherListNorExportWithoutIt()
         Dim f As New informes
         f.Show()
         f.lnkInformes.GetType().GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lnkInformes, {New LinkLabelLinkClickedEventArgs(f.lnkInformes.Links(0))})
@@ -142,6 +142,10 @@ Public Class informesTests
         Assert.StartsWith("Server=127.0.0.1,1;", localSettings.oldConnectionString)
         viejos.aplicacionesConsultar.PerformClick()
         Assert.Empty(viejos.applicationReportRows)
+        Dim fichero = Path.Combine(Path.GetTempPath(), "informe viejo " & Guid.NewGuid().ToString("N") & ".xls")
+        Dim avisos = respondiendo(Sub() viejos.aplicacionesExportarExcel.PerformClick(), fichero)
+        Assert.StartsWith("Se ha producido un error", avisos.Single()) ' not the rows of the current database
+        Assert.False(File.Exists(fichero))
         viejos.Close()
         Assert.Equal("", localSettings.oldConnectionString)
     End Sub
