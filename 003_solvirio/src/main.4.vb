@@ -295,9 +295,9 @@ Public Class ficherosBrain
     End Sub
     Public Sub removeMonitorUSB()
         remoteSettings.monitorUSB(Me.PCName, "Everyone") = False
-        ' Turning off USB monitoring also clears the lock, so storage is not left locked without
-        ' monitoring.
-        remoteSettings.usbBloqueado(Me.PCName) = False
+        ' Turning off USB monitoring also clears the lock, as unticking it does (the registry of this
+        ' computer too), so storage is not left locked without monitoring.
+        configureUSBLock(False)
         remoteSettings.necesitaReinicioHelper(Me.PCName, "Everyone") = True
         remoteSettings.necesitaReinicioServicio(Me.PCName, "Everyone") = True
     End Sub

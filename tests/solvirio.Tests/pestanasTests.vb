@@ -136,7 +136,7 @@ Public Class pestanasTests
         respondiendo(Sub() f.tsbEliminarCarpeta.PerformClick(), AddressOf aceptar)
         Assert.Equal(3, db.getListOfDirectories(equipo).Count)
 
-        ' USB drives: lock writing (the registry of this PC), then stop watching them.
+        ' USB drives: lock writing (the registry of this PC), then stop watching them, which unlocks them too.
         f.tvFicheros.SelectedNode = f.tvFicheros.Nodes(3)
         f.cbBloquearUSB.Checked = True
         f.btnAplicarFicheros.PerformClick()
@@ -149,6 +149,10 @@ Public Class pestanasTests
         respondiendo(Sub() f.tsbEliminarCarpeta.PerformClick(), AddressOf aceptar)
         Assert.False(fenviRia.remoteSettings.monitorUSB(equipo))
         Assert.Equal(3, f.tvFicheros.Nodes.Count)
+        Using usb = Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\services\USBSTOR"), politica = Registry.LocalMachine.OpenSubKey("SYSTEM\CurrentControlSet\Control\StorageDevicePolicies")
+            Assert.Equal(3, usb.GetValue("Start"))
+            Assert.Equal(0, politica.GetValue("WriteProtect"))
+        End Using
 
         Dim formFiltros As New filtros(equipo)
         formFiltros.Show()
