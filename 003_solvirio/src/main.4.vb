@@ -34,7 +34,7 @@ Partial Public Class main
             Dim proceso As System.Diagnostics.Process
 
 
-            For Each proceso In System.Diagnostics.Process.GetProcessesByName("obvaVio")
+            For Each proceso In procesos.getProcessesByProgramName("obvaVio")
                 proceso.Kill()
             Next
 

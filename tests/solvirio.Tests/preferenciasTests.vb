@@ -69,6 +69,22 @@ Public Class preferenciasTests
         Assert.Equal(6D, otraVez.numMeses.Value)
         otraVez.btnAceptar.PerformClick()
         Assert.Equal(2, cambiosDeIdioma.Count)
+
+        ' main takes the change: the running tray icon ends and starts again, so one runs.
+        Dim carpeta = Path.Combine(Path.GetTempPath(), "preferencias" & Guid.NewGuid().ToString("N")) & "/"
+        Directory.CreateDirectory(carpeta)
+        File.WriteAllText(carpeta & "Encrypt2.exe", "#!/bin/sh" & vbLf)
+        File.WriteAllText(carpeta & "obvaVio.exe", "#!/bin/sh" & vbLf & "sleep 60" & vbLf)
+        Process.Start("chmod", "+x " & carpeta & "Encrypt2.exe " & carpeta & "obvaVio.exe").WaitForExit()
+        localSettings.rutaPrograma = carpeta
+        Process.Start(carpeta & "obvaVio.exe")
+        Assert.True(esperar(Function() procesos.getProcessesByProgramName("obvaVio").Count = 1))
+        Dim conMain As New preferencias(New main, equipo)
+        conMain.Show()
+        conMain.cbIdioma.SelectedIndex = 0 ' Spanish
+        conMain.btnAceptar.PerformClick()
+        Assert.True(esperar(Function() procesos.getProcessesByProgramName("obvaVio").Count = 1))
+        procesos.getProcessesByProgramName("obvaVio").ForEach(Sub(p) p.Kill())
     End Sub
 
     <Fact>
