@@ -45,7 +45,8 @@ Public Class alertViewForm
 
         Me.Text = title
 
-        Dim bollillos = 13
+        ' One line of text in the form's font, 13 px on Windows (Mono draws no text in a lower label).
+        Dim bollillos = TextRenderer.MeasureText("A", Me.Font).Height
         Dim margen = 10
         Dim padding = 10
         Dim ancho = 17

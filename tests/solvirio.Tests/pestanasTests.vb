@@ -69,6 +69,8 @@ Public Class pestanasTests
         f.tsmiOffice.PerformClick()
         ' An empty name leaves the alert open; the name typed next is added.
         respondiendo(Sub() f.tsmiEscribirManual.PerformClick(), AddressOf aceptar, escribir("nomina.exe"))
+        ' The alert's message and caption are each at least a line of their font high: Mono draws no text in a lower label.
+        Assert.All(f.alertViewAñadirAplicacion.panel.Controls.OfType(Of Label)(), Sub(l) Assert.InRange(l.Height, TextRenderer.MeasureText(l.Text, l.Font).Height, 1000))
         Assert.Equal({"winword.exe", "excel.exe", "msaccess.exe", "outlook.exe", "powerpnt.exe", "onenote.exe", "nomina.exe"}, nombres(f.tvAplicaciones))
 
         f.tvAplicaciones.SelectedNode = f.tvAplicaciones.Nodes(0)
