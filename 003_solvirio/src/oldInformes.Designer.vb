@@ -239,6 +239,7 @@ Partial Class oldInformes
         'ToolStrip1
         '
         Me.ToolStrip1.BackColor = System.Drawing.Color.Transparent
+        Me.ToolStrip1.BackgroundImage = CType(resources.GetObject("ToolStrip1.BackgroundImage"), System.Drawing.Image)
         Me.ToolStrip1.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.aplicacionesConsultar, Me.aplicacionesExportarExcel})
         Me.ToolStrip1.Location = New System.Drawing.Point(3, 106)
@@ -478,6 +479,7 @@ Partial Class oldInformes
         'toolstripFicheros
         '
         Me.toolstripFicheros.BackColor = System.Drawing.Color.Transparent
+        Me.toolstripFicheros.BackgroundImage = CType(resources.GetObject("toolstripFicheros.BackgroundImage"), System.Drawing.Image)
         Me.toolstripFicheros.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.toolstripFicheros.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ficherosConsultar, Me.ficherosExportarExcel})
         Me.toolstripFicheros.Location = New System.Drawing.Point(3, 106)
@@ -777,6 +779,7 @@ Partial Class oldInformes
         'ToolStrip3
         '
         Me.ToolStrip3.BackColor = System.Drawing.Color.Transparent
+        Me.ToolStrip3.BackgroundImage = CType(resources.GetObject("ToolStrip3.BackgroundImage"), System.Drawing.Image)
         Me.ToolStrip3.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.ToolStrip3.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.internetConsultar, Me.internetExportarExcel})
         Me.ToolStrip3.Location = New System.Drawing.Point(3, 106)
@@ -1061,6 +1064,7 @@ Partial Class oldInformes
         'ToolStrip2
         '
         Me.ToolStrip2.BackColor = System.Drawing.Color.Transparent
+        Me.ToolStrip2.BackgroundImage = CType(resources.GetObject("ToolStrip2.BackgroundImage"), System.Drawing.Image)
         Me.ToolStrip2.GripStyle = System.Windows.Forms.ToolStripGripStyle.Hidden
         Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.cifradosConsultar, Me.cifradosExportarExcel})
         Me.ToolStrip2.Location = New System.Drawing.Point(3, 97)
