@@ -120,6 +120,7 @@ Public Class solvirioTests
         f.btnActivarDetener.PerformClick()
         Assert.True(esperar(Function() f.labelActivoDetenido.Text <> defaults.main_summary_serviceStoppedLabel))
         Assert.Equal(defaults.main_summary_labelActivoDetenido3 & " " & equipo & ") " & defaults.main_summary_labelActivoDetenido2, f.labelActivoDetenido.Text)
+        Assert.InRange(f.btnVerInformes.Right, 0, f.Información.ClientSize.Width) ' the button follows the label, inside its box
         Assert.Equal(ServiceControllerStatus.Running, servicio.Status)
         Assert.True(fenviRia.remoteSettings.servicioActivo(equipo))
 
