@@ -92,20 +92,21 @@ Public Class Encrypt2Tests
         Dim c = carpetaNueva("e4")
         Dim datos(300000) As Byte
         Call New Random(4).NextBytes(datos)
-        File.WriteAllBytes(Path.Combine(c, "foto.jpg"), datos)
+        File.WriteAllBytes(Path.Combine(c, "informe.v2.docx"), datos)
+        File.WriteAllText(Path.Combine(c, "informe.docx"), "otro")
         Directory.CreateDirectory(Path.Combine(c, "sub.d"))
         File.WriteAllText(Path.Combine(c, "sub.d", "LEEME"), "sin extensión")
-        cifrado(Path.Combine(c, "foto.jpg"), Path.Combine(c, "foto.cryx"), "clave")
+        cifrado(Path.Combine(c, "informe.v2.docx"), Path.Combine(c, "informe.v2.cryx"), "clave")
         cifrado(Path.Combine(c, "sub.d", "LEEME"), Path.Combine(c, "sub.d", "LEEME.cryx"), "clave")
-        File.Delete(Path.Combine(c, "foto.jpg")) : File.Delete(Path.Combine(c, "sub.d", "LEEME"))
+        File.Delete(Path.Combine(c, "informe.v2.docx")) : File.Delete(Path.Combine(c, "sub.d", "LEEME"))
 
         enHilo(Sub()
-        Dim mal As New pedirPwdDescifrado(Path.Combine(c, "foto.cryx"), pedirPwdDescifrado.decryptMode.decrypt)
+        Dim mal As New pedirPwdDescifrado(Path.Combine(c, "informe.v2.cryx"), pedirPwdDescifrado.decryptMode.decrypt)
         mal.Show()
         mal.TextBox1.Text = "otra"
         Assert.Contains("MessageBoxForm", cerrando(Sub() mal.btnDescifrar.PerformClick(), AddressOf esMensaje))
         End Sub)
-        Assert.Equal({"foto.cryx"}, Directory.GetFiles(c).Select(AddressOf Path.GetFileName))
+        Assert.Equal({"informe.docx", "informe.v2.cryx"}, Directory.GetFiles(c).Select(AddressOf Path.GetFileName).OrderBy(Function(a) a, StringComparer.Ordinal))
 
         enHilo(Sub()
         Dim f As New pedirPwdDescifrado(c, pedirPwdDescifrado.decryptMode.decrypt)
@@ -113,7 +114,8 @@ Public Class Encrypt2Tests
         f.TextBox1.Text = "clave"
         cerrando(Sub() f.btnDescifrar.PerformClick(), Function(d) TypeOf d Is Progreso AndAlso DirectCast(d, Progreso).numberOfProcessedFiles = 2)
         End Sub)
-        Assert.Equal(datos, File.ReadAllBytes(Path.Combine(c, "foto.jpg")))
+        Assert.Equal(datos, File.ReadAllBytes(Path.Combine(c, "informe.v2.docx")))
+        Assert.Equal("otro", File.ReadAllText(Path.Combine(c, "informe.docx")))
         Assert.Equal("sin extensión", File.ReadAllText(Path.Combine(c, "sub.d", "LEEME")))
         Assert.Empty(Directory.GetFiles(c, "*.cryx", SearchOption.AllDirectories))
     End Sub
@@ -125,9 +127,9 @@ Public Class Encrypt2Tests
         File.WriteAllText(editor, "#!/bin/sh" & vbLf & "echo editado >> ""$1""" & vbLf)
         Process.Start("chmod", "+x " & editor).WaitForExit()
         Environment.SetEnvironmentVariable("VISUAL", editor)
-        File.WriteAllText(Path.Combine(c, "doc.txt"), "hola" & vbLf)
-        Dim cryx = cifrado(Path.Combine(c, "doc.txt"), Path.Combine(c, "doc.cryx"), "clave")
-        File.Delete(Path.Combine(c, "doc.txt"))
+        File.WriteAllText(Path.Combine(c, "doc.v2.txt"), "hola" & vbLf)
+        Dim cryx = cifrado(Path.Combine(c, "doc.v2.txt"), Path.Combine(c, "doc.v2.cryx"), "clave")
+        File.Delete(Path.Combine(c, "doc.v2.txt"))
         Dim antes = File.ReadAllBytes(cryx)
 
         enHilo(Sub()
@@ -135,12 +137,12 @@ Public Class Encrypt2Tests
                    f.Show()
                    f.TextBox1.Text = "clave"
                    f.btnDescifrar.PerformClick()
-                   Assert.True(esperar(Function() Not File.Exists(Path.Combine(Path.GetTempPath(), "doc.txt")) AndAlso Not File.ReadAllBytes(cryx).SequenceEqual(antes)))
+                   Assert.True(esperar(Function() Not File.Exists(Path.Combine(Path.GetTempPath(), "doc.v2.txt")) AndAlso Not File.ReadAllBytes(cryx).SequenceEqual(antes)))
                End Sub)
         Using crypto As New cryptoLib.Crypto
-            Assert.Equal("txt", crypto.DecryptFile(cryx, Path.Combine(c, "doc"), "clave"))
+            Assert.Equal("txt", crypto.DecryptFile(cryx, Path.Combine(c, "doc.v2"), "clave"))
         End Using
-        Assert.Equal("hola" & vbLf & "editado" & vbLf, File.ReadAllText(Path.Combine(c, "doc.txt")))
+        Assert.Equal("hola" & vbLf & "editado" & vbLf, File.ReadAllText(Path.Combine(c, "doc.v2.txt")))
     End Sub
 
     <Fact>

@@ -64,7 +64,7 @@ Public Class etencryptUSBTests
         Directory.CreateDirectory(Path.Combine(carpeta, "sub"))
         localSettings.passwordInMD5 = Encriptar.GetMd5Hash(pwd)
         File.WriteAllText(Path.Combine(carpeta, "a.txt"), "hola")
-        File.WriteAllText(Path.Combine(carpeta, "sub", "b.doc"), "mundo")
+        File.WriteAllText(Path.Combine(carpeta, "sub", "b.v2.doc"), "mundo")
     End Sub
 
     Private Sub cifrarTodo(ByVal pwd As String)
@@ -107,7 +107,7 @@ Public Class etencryptUSBTests
 
         Assert.False(File.Exists(Path.Combine(carpeta, "a.txt")))
         Assert.True(File.Exists(Path.Combine(carpeta, "a.cryx")))
-        Assert.True(File.Exists(Path.Combine(carpeta, "sub", "b.cryx")))
+        Assert.True(File.Exists(Path.Combine(carpeta, "sub", "b.v2.cryx")))
         Assert.True(File.Exists(Path.Combine(carpeta, "password.EtEncryptUsbConfig")))
     End Sub
 
@@ -131,7 +131,7 @@ Public Class etencryptUSBTests
         esperar()
 
         Assert.Equal("hola", File.ReadAllText(Path.Combine(carpeta, "a.txt")))
-        Assert.Equal("mundo", File.ReadAllText(Path.Combine(carpeta, "sub", "b.doc")))
+        Assert.Equal("mundo", File.ReadAllText(Path.Combine(carpeta, "sub", "b.v2.doc")))
         Assert.False(File.Exists(Path.Combine(carpeta, "a.cryx")))
     End Sub
 
@@ -149,9 +149,9 @@ Public Class etencryptUSBTests
         seleccion.didEnterPassword("clave", Nothing)
         esperar()
 
-        Assert.Equal("mundo", File.ReadAllText(Path.Combine(destino, "sub", "b.doc")))
+        Assert.Equal("mundo", File.ReadAllText(Path.Combine(destino, "sub", "b.v2.doc")))
         Assert.False(File.Exists(Path.Combine(destino, "a.txt")))
-        Assert.True(File.Exists(Path.Combine(carpeta, "sub", "b.cryx")))
+        Assert.True(File.Exists(Path.Combine(carpeta, "sub", "b.v2.cryx")))
         Directory.Delete(destino, True)
     End Sub
 
@@ -186,7 +186,7 @@ Public Class etencryptUSBTests
     <Fact>
     Public Sub U6_theErrorLogLinkShowsTheFilesThatFailed()
         preparar("clave")
-        Dim enUso = Path.Combine(carpeta, "sub", "b.doc")
+        Dim enUso = Path.Combine(carpeta, "sub", "b.v2.doc")
         Using New FileStream(enUso, FileMode.Open, FileAccess.Read, FileShare.None)
             cifrarTodo("clave")
         End Using

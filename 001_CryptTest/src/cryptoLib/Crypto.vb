@@ -609,18 +609,9 @@ Namespace cryptoLib
 
                 If IO.File.Exists(outFile) Then
                     'rename the output file to contain extension
-                    Dim noExt = outFile
-                    Dim ext As String
-
-                    ext = Path.GetFileName(outFile)
-
-                    If ext.Contains(".") Then
-                        noExt = outFile.Substring(0, outFile.LastIndexOf("."))
-                    End If
-
                     Dim outWithExt As String
 
-                    outWithExt = noExt & "." & origExt
+                    outWithExt = outFile & "." & origExt
 
                     If System.IO.File.Exists(outWithExt) Then
                         System.IO.File.Delete(outWithExt)
