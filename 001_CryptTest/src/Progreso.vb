@@ -340,10 +340,11 @@ Public Class Progreso
                     ' and moves on to the next file.
                     If filesToProcess.Count = 1 Then
                         ' The form is hidden from its own thread: Hide from this worker hangs under Mono.
+                        ' Application.Exit inside Invoke leaves Mono's outer message loop running.
                         Me.Invoke(Sub()
                                       Me.Hide()
                                       MessageBox.Show(My.Resources.defaults.progress_incorrect_pass)
-                                      Application.Exit()
+                                      Environment.Exit(0)
                                   End Sub)
                     Else
                         If MessageBox.Show(My.Resources.defaults.progress_1 & " " & currentFile & vbNewLine &
@@ -387,7 +388,7 @@ Public Class Progreso
                     Me.Invoke(Sub()
                                   Me.Hide()
                                   MessageBox.Show(My.Resources.defaults.progress_incorrect_pass)
-                                  Application.Exit()
+                                  Environment.Exit(0)
                               End Sub)
                 End Try
             Next

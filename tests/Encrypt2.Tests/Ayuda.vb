@@ -76,6 +76,11 @@ Module Ayuda
         Return f.GetType.Name = "MessageBoxForm"
     End Function
 
+    ''' <summary>Runs xdotool, which types and clicks into the program's windows as its user does.</summary>
+    Sub xdo(argumentos As String)
+        Process.Start(New ProcessStartInfo("xdotool", argumentos) With {.UseShellExecute = False}).WaitForExit(20000)
+    End Sub
+
     Function ejecutar(ParamArray argumentos As String()) As Process
         Dim inicio As New ProcessStartInfo("mono", """" & programa & """ " & String.Join(" ", argumentos.Select(Function(a) """" & a & """"))) With {.UseShellExecute = False}
         Return Process.Start(inicio)

@@ -88,7 +88,7 @@ Public Class Encrypt2Tests
     End Sub
 
     <Fact>
-    Sub E4_decrypts_back_to_the_same_bytes_and_names_and_a_wrong_password_loses_nothing()
+    Sub E4_decrypts_back_to_the_same_bytes_and_names_and_a_wrong_password_loses_nothing_and_ends()
         Dim c = carpetaNueva("e4")
         Dim datos(300000) As Byte
         Call New Random(4).NextBytes(datos)
@@ -100,12 +100,14 @@ Public Class Encrypt2Tests
         cifrado(Path.Combine(c, "sub.d", "LEEME"), Path.Combine(c, "sub.d", "LEEME.cryx"), "clave")
         File.Delete(Path.Combine(c, "informe.v2.docx")) : File.Delete(Path.Combine(c, "sub.d", "LEEME"))
 
-        enHilo(Sub()
-        Dim mal As New pedirPwdDescifrado(Path.Combine(c, "informe.v2.cryx"), pedirPwdDescifrado.decryptMode.decrypt)
-        mal.Show()
-        mal.TextBox1.Text = "otra"
-        Assert.Contains("MessageBoxForm", cerrando(Sub() mal.btnDescifrar.PerformClick(), AddressOf esMensaje))
-        End Sub)
+        ' As its user does: the password typed into the program, OK on the message, and the program ends.
+        For Each verbo In {"/d", "/r"}
+            Using p = ejecutar(verbo, Path.Combine(c, "informe.v2.cryx"))
+                xdo("search --sync --onlyvisible --name ^(Descifrar|Abrir)$ sleep 1 type --delay 50 otra")
+                xdo("key Return search --sync --onlyvisible --name ^OK$ mousemove --window %1 5 5 sleep 0.5 click 1")
+                Assert.True(p.WaitForExit(20000), verbo)
+            End Using
+        Next
         Assert.Equal({"informe.docx", "informe.v2.cryx"}, Directory.GetFiles(c).Select(AddressOf Path.GetFileName).OrderBy(Function(a) a, StringComparer.Ordinal))
 
         enHilo(Sub()
