@@ -106,7 +106,8 @@ Public Class frmBarraMobileEdition : Implements frmPwd.frmPwdDelegate, frmNuevoP
 
             Dim nuevoPwd As New frmNuevoPwd(Me)
             nuevoPwd.ShowDialog()
-            Me.Close()
+            ' Dispose, not Close: Mono leaves this hidden form disabled after the dialogs, and ignores its Close.
+            Me.Dispose()
 
         End If
 

@@ -173,6 +173,8 @@ Public Class etencryptUSBTests
         barra.alertReset.btnAceptar.PerformClick()
         esperar()
         t.Stop()
+        ' The hidden toolbar, the main form, is gone, so the program ends when the last window closes.
+        Assert.True(barra.IsDisposed)
 
         Assert.Equal(Encriptar.GetMd5Hash("nueva"), localSettings.passwordInMD5)
         Dim salida = Path.Combine(carpeta, "a")
