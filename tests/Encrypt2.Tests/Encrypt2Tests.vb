@@ -103,7 +103,7 @@ Public Class Encrypt2Tests
         ' As its user does: the password typed into the program, OK on the message, and the program ends.
         For Each verbo In {"/d", "/r"}
             Using p = ejecutar(verbo, Path.Combine(c, "informe.v2.cryx"))
-                xdo("search --sync --onlyvisible --name ^(Descifrar|Abrir)$ sleep 1 type --delay 50 otra")
+                xdo("search --sync --onlyvisible --name ""^(Descifrar|Abrir) "" windowfocus --sync %1 sleep 1 type --delay 50 otra")
                 xdo("key Return search --sync --onlyvisible --name ^OK$ mousemove --window %1 5 5 sleep 0.5 click 1")
                 Assert.True(p.WaitForExit(20000), verbo)
             End Using
