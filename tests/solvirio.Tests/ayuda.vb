@@ -2,6 +2,13 @@ Imports System.Threading
 
 ''' <summary>What the solvirio tests share: a new database, waiting on the UI thread, closing the forms.</summary>
 Module ayuda
+    ' The program's application framework passes an exception in a window procedure to its UnhandledException
+    ' handler, which logs it; without one Mono closes every window (Application.Exit). The loading window's
+    ' thread is aborted by the program, at times while that window handles a message.
+    Sub New()
+        AddHandler Application.ThreadException, Sub(s, e) solvirioSettings.log.Anotacion(e.Exception)
+    End Sub
+
     ''' <summary>A new, empty database, as login creates it (program password "admin").</summary>
     Sub baseDeDatosNueva()
         File.Delete(localSettings.sqlLiteDatabasePath)
