@@ -223,11 +223,13 @@ Public Class Encrypt2Tests
     Sub E10_usb_copies_the_usb_edition_to_the_drive()
         Dim unidad = carpetaNueva("e10")
         Environment.SetEnvironmentVariable("HOMEDRIVE", "/home")
+        Dim original = File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(programa), "etencrypt USB.exe"))
         Using p = ejecutar("/usb", unidad)
-            Assert.True(esperar(Function() File.Exists(Path.Combine(unidad, "etencrypt USB.exe"))))
+            ' The copy is whole once it has the original's length; the program is ended only then.
+            Assert.True(esperar(Function() File.Exists(Path.Combine(unidad, "etencrypt USB.exe")) AndAlso New FileInfo(Path.Combine(unidad, "etencrypt USB.exe")).Length = original.Length))
             p.Kill()
         End Using
-        Assert.Equal(File.ReadAllBytes(Path.Combine(Path.GetDirectoryName(programa), "etencrypt USB.exe")), File.ReadAllBytes(Path.Combine(unidad, "etencrypt USB.exe")))
+        Assert.Equal(original, File.ReadAllBytes(Path.Combine(unidad, "etencrypt USB.exe")))
     End Sub
 
     <Fact>
