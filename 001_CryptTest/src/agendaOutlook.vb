@@ -9,6 +9,8 @@ Public Class agendaOutlook
     Public Property isSearching As Boolean = False
     Public Property isSendingMail As Boolean = True
 
+    Private ReadOnly contactsLock As New Object
+
     Public Sub New(_isSendingMail As Boolean)
 
         Dim currentUICulture As String
@@ -92,7 +94,9 @@ Public Class agendaOutlook
                                 ' name. With no match it is empty, and the row shows the "assign"
                                 ' text.
                                 Dim contact As etencryptSettings.agendaOutlookContact = New etencryptSettings.agendaOutlookContact(myContact.FullName, myContact.Email1Address, getContactWithMail(myContact.FullName).password)
-                                Me.listOfContacts.Add(contact)
+                                SyncLock contactsLock
+                                    Me.listOfContacts.Add(contact)
+                                End SyncLock
                             Catch ex As Exception
 
                             End Try
@@ -241,11 +245,13 @@ Public Class agendaOutlook
         Else
             Me.isSearching = True
             Me.listOfContactsSearchResults.Clear()
-            For Each contact As etencryptSettings.agendaOutlookContact In Me.listOfContacts
-                If contact.mail.ToLower.Contains(text) Or contact.nombre.ToLower.Contains(text) Then
-                    Me.listOfContactsSearchResults.Add(contact)
-                End If
-            Next
+            SyncLock contactsLock
+                For Each contact As etencryptSettings.agendaOutlookContact In Me.listOfContacts
+                    If contact.mail.ToLower.Contains(text) Or contact.nombre.ToLower.Contains(text) Then
+                        Me.listOfContactsSearchResults.Add(contact)
+                    End If
+                Next
+            End SyncLock
             Me.ListView1.VirtualListSize = Me.listOfContactsSearchResults.Count
         End If
 
