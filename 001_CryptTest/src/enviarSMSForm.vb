@@ -168,9 +168,9 @@ Public Class enviarSMSForm
         listaNumeros = churro.Split(",")
         finalString = ""
         For Each telf In listaNumeros
-            numero = telf
+            numero = telf.Trim()
             If numero.StartsWith("(") Then
-                numero = numero.Substring(numero.LastIndexOf(")") + 2)
+                numero = numero.Substring(Math.Min(numero.LastIndexOf(")") + 2, numero.Length))
             End If
             If Not numero.StartsWith("+") And numero <> "" Then
                 numero = "+34" + numero
