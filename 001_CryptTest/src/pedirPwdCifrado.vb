@@ -140,11 +140,11 @@ Public Class pedirPwdCifrado
 
                     If cbDescifrarOnline.Checked Then 'Web
                         ' For example, "informe.docx" gives "informe.html".
-                        fichadj = finfo.Name.Replace(finfo.Extension, "") & ".html"
+                        fichadj = Path.GetFileNameWithoutExtension(finfo.Name) & ".html"
                         aviso = "El mensaje está listo para enviarse con los siguientes archivos o vínculos adjuntos:" & vbNewLine & fichadj _
                         & vbNewLine & vbNewLine & "Nota: para protegerse de virus, los programas de correo electrónico pueden impedir el envío o recepción de ciertos archivos adjuntos. Consulte la configuración de seguridad del programa."
                     Else 'Cifrado
-                        fichadj = finfo.Name.Replace(finfo.Extension, "") & ".cryx"
+                        fichadj = Path.GetFileNameWithoutExtension(finfo.Name) & ".cryx"
                         aviso = "Nota: para descifrar el fichero adjunto, deberá descargar primero ET-Encrypt para Windows en http://descifrador.example/Encrypt2.application"
                     End If
                     ' The attachment is looked for in parentDir, which is the file's own folder or
@@ -161,10 +161,11 @@ Public Class pedirPwdCifrado
                             File.Delete(archivoAdjunto)
                         End If
                         ' This is reached only when sending did not throw. Exceptions are
-                        ' swallowed.
+                        ' shown to the user and the form is closed.
                         Me.Close()
                     Catch ex As Exception
-
+                        MessageBox.Show(ex.Message)
+                        Me.Close()
                     End Try
                 End If
             End If
