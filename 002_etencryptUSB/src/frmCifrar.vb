@@ -39,9 +39,11 @@ Public Class frmCifrar
     End Sub
     Delegate Sub AddItemCallBack(ByVal e As CryptoEventArgs)
     Private Sub progressBarTick(e As CryptoEventArgs)
-        ' Maximum is set before Value so the new value stays in range.
-        pgbProgress.Maximum = e.BytesTotal
-        pgbProgress.Value = e.BytesDone
+        ' Maximum is set before Value so the new value stays in range. The byte counts are
+        ' scaled down so that they fit in Int32.
+        Dim escala As Long = e.BytesTotal \ Integer.MaxValue + 1
+        pgbProgress.Maximum = Convert.ToInt32(e.BytesTotal \ escala)
+        pgbProgress.Value = Convert.ToInt32(e.BytesDone \ escala)
 
         If done <> 0 Then
             lblQueue.Text = "Cifrados: " & done.ToString & " de " & aencriptar.Count.ToString

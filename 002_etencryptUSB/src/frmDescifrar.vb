@@ -57,9 +57,10 @@ Public Class frmDescifrar
     End Sub
 
     Private Sub progressBarTick(e As CryptoEventArgs)
-        ' The byte counts are converted to Int32, so they must stay below 2,147,483,648.
-        pgbProgress.Maximum = Convert.ToInt32(e.BytesTotal)
-        pgbProgress.Value = Convert.ToInt32(e.BytesDone)
+        ' The byte counts are scaled down so that they fit in Int32.
+        Dim escala As Long = e.BytesTotal \ Integer.MaxValue + 1
+        pgbProgress.Maximum = Convert.ToInt32(e.BytesTotal \ escala)
+        pgbProgress.Value = Convert.ToInt32(e.BytesDone \ escala)
 
         If done <> 0 Then
             lblQueue.Text = "Descifrados: " & done.ToString() & " de " & aencriptar.Count.ToString()
@@ -111,6 +112,7 @@ Public Class frmDescifrar
 
 
     Private Sub desencriptar(e As String)
+        Dim salida As String = ""
         Try
 
             Dim filename As String
@@ -134,12 +136,13 @@ Public Class frmDescifrar
             If IO.File.Exists(destDirectory & "\" & carpeta & "\" & filename) Then
                 File.Delete(destDirectory & "\" & carpeta & "\" & filename)
             End If
-            ext = "." & _crypto.DecryptFile(e, destDirectory & "\" & carpeta & "\" & filename, Me.pwd)
+            salida = destDirectory & "\" & carpeta & "\" & filename
+            ext = "." & _crypto.DecryptFile(e, salida, Me.pwd)
 
             If deleteOriginals Then
-                ' The encrypted file is deleted only when a file named like it, with ".cryx"
-                ' replaced by the returned extension, exists beside it.
-                If IO.File.Exists(e.Replace(".cryx", ext)) And IO.File.Exists(e) Then
+                ' The encrypted file is deleted only when the output, with the returned
+                ' extension appended, exists in the destination folder.
+                If IO.File.Exists(salida & ext) And IO.File.Exists(e) Then
                     IO.File.Delete(e)
                 End If
             End If
@@ -152,21 +155,18 @@ Public Class frmDescifrar
             Me.panelErrores.Visible = True
 
             'eliminamos el archivo que no se descifró:
-            If IO.File.Exists(e.Replace(".cryx", "")) Then
-                Try
-                    IO.File.Delete(e.Replace(".cryx", ""))
-                    ' Only asks when more than one file is queued. Answering No stops the queue
-                    ' after this file.
-                    If aencriptar.Count > 1 Then
-                        If MessageBox.Show("La contraseña del archivo: " & vbNewLine & e & vbNewLine & "es incorrecta. ¿Desea continuar el descifrado de los demás archivos?", "Contraseña incorrecta", MessageBoxButtons.YesNo, MessageBoxIcon.None) = DialogResult.No Then
-                            _cancel = True
-                        End If
-                    End If
-
-
-
-                Catch ex2 As Exception
-                End Try
+            Try
+                If IO.File.Exists(salida) Then
+                    IO.File.Delete(salida)
+                End If
+            Catch ex2 As Exception
+            End Try
+            ' Only asks when more than one file is queued. Answering No stops the queue
+            ' after this file.
+            If aencriptar.Count > 1 Then
+                If MessageBox.Show("La contraseña del archivo: " & vbNewLine & e & vbNewLine & "es incorrecta. ¿Desea continuar el descifrado de los demás archivos?", "Contraseña incorrecta", MessageBoxButtons.YesNo, MessageBoxIcon.None) = DialogResult.No Then
+                    _cancel = True
+                End If
             End If
         Finally
         End Try
