@@ -72,7 +72,7 @@ Public Class frmDesencriptarSeleccion : Implements frmPwd.frmPwdDelegate
                 ' Only childless nodes are collected, so a ticked folder contributes through its
                 ' files.
                 If nodo.Nodes.Count = 0 Then
-                    If nodo.Checked Then
+                    If nodo.Checked AndAlso Not Directory.Exists(nodo.Tag) Then
                         anodes.Add(nodo)
                     End If
                 Else
@@ -83,7 +83,7 @@ Public Class frmDesencriptarSeleccion : Implements frmPwd.frmPwdDelegate
         Else
             For Each nodo As TreeNode In parentnode.Nodes
                 If nodo.Nodes.Count = 0 Then
-                    If nodo.Checked Then
+                    If nodo.Checked AndAlso Not Directory.Exists(nodo.Tag) Then
                         anodes.Add(nodo)
                     End If
                 Else
