@@ -42,7 +42,10 @@ Public Class HKLM
 
             For Each nodo In nodos
                 Dim PrimaryKey As RegistryKey = Registry.LocalMachine.OpenSubKey(root, True)
-                PrimaryKey.CreateSubKey(nodo)
+                Using (PrimaryKey)
+                    Using (PrimaryKey.CreateSubKey(nodo))
+                    End Using
+                End Using
                 root &= nodo & "\"
             Next
 
@@ -89,7 +92,10 @@ Public Class HKCR
 
             For Each nodo In nodos
                 Dim PrimaryKey As RegistryKey = Registry.ClassesRoot.OpenSubKey(root, True)
-                PrimaryKey.CreateSubKey(nodo)
+                Using (PrimaryKey)
+                    Using (PrimaryKey.CreateSubKey(nodo))
+                    End Using
+                End Using
                 root &= nodo & "\"
             Next
 
