@@ -20,6 +20,8 @@ Public Class alertViewForm
         ' This call is required by the designer.
         InitializeComponent()
 
+        Me.Text = title
+
         Dim padding As Integer = 15
         Me.Size = New Size(Me.Size.Width, Me.Size.Height + padding)
         Dim label As New Label
