@@ -19,7 +19,7 @@ Public Class clsZip
     ''' both the count and the last used index.
     ''' </summary>
     Private Files() As sFiles
-    Private NbFiles As Short
+    Private NbFiles As Integer
     ''' <summary>
     ''' ReDim Buffer(UnByte) sets the upper bound, so the copy buffer holds 1025 bytes.
     ''' </summary>
@@ -108,35 +108,40 @@ Public Class clsZip
         ReDim Buffer(UnByte)
         Dim ReadLen As Short = 1
         Dim WriteLen As Integer
-        Dim File As Short
+        Dim File As Integer
         Dim Entry As ICSharpCode.SharpZipLib.Zip.ZipEntry
         Dim Zip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(Out)
-        ' Starts at 1 because slot 0 of Files is never filled.
-        For File = 1 To NbFiles
-            InS = New System.IO.FileStream(Files(File).PhysicalFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
-            Entry = New ICSharpCode.SharpZipLib.Zip.ZipEntry(Files(File).MappedFile)
-            Zip.PutNextEntry(Entry)
-            ' Every entry is deflated at level 6.
-            Zip.SetLevel(6)
-            ' The first read happens before the loop, so an empty file writes a zero-length entry
-            ' and the loop is skipped. The loop then runs until the bytes read reach the length of
-            ' the open stream.
-            WriteLen = InS.Read(Buffer, 0, Buffer.Length)
-            Zip.Write(Buffer, 0, WriteLen)
-            Try
-                Do While WriteLen < InS.Length
-                    ReadLen = InS.Read(Buffer, 0, Buffer.Length)
-                    Zip.Write(Buffer, 0, ReadLen)
-                    WriteLen += ReadLen
-                Loop
-            Catch ex As Exception
-                Throw ex
-            End Try
-            InS.Close()
-        Next
-        ' Finish writes the central directory. Without it, the archive cannot be listed or read.
-        Zip.Finish()
-        Zip.Close()
+        If _Password <> "" Then Zip.Password = _Password
+        Try
+            ' Starts at 1 because slot 0 of Files is never filled.
+            For File = 1 To NbFiles
+                InS = New System.IO.FileStream(Files(File).PhysicalFile, System.IO.FileMode.Open, System.IO.FileAccess.Read)
+                Entry = New ICSharpCode.SharpZipLib.Zip.ZipEntry(Files(File).MappedFile)
+                Zip.PutNextEntry(Entry)
+                ' Every entry is deflated at level 6.
+                Zip.SetLevel(6)
+                ' The first read happens before the loop, so an empty file writes a zero-length entry
+                ' and the loop is skipped. The loop then runs until the bytes read reach the length of
+                ' the open stream.
+                WriteLen = InS.Read(Buffer, 0, Buffer.Length)
+                Zip.Write(Buffer, 0, WriteLen)
+                Try
+                    Do While WriteLen < InS.Length
+                        ReadLen = InS.Read(Buffer, 0, Buffer.Length)
+                        Zip.Write(Buffer, 0, ReadLen)
+                        WriteLen += ReadLen
+                    Loop
+                Catch ex As Exception
+                    Throw ex
+                End Try
+                InS.Close()
+            Next
+            ' Finish writes the central directory. Without it, the archive cannot be listed or read.
+            Zip.Finish()
+            Zip.Close()
+        Finally
+            Out.Close()
+        End Try
     End Sub
     ''' <summary>
     ''' Looks up one entry by full name, compared case-insensitively, and writes it to Folder plus
@@ -156,58 +161,63 @@ Public Class clsZip
         Dim Entry As ICSharpCode.SharpZipLib.Zip.ZipEntry
         Dim FileFound As Boolean = False
         Dim Zip As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(System.IO.File.OpenRead(_Zip_File))
-        ' Entries are read in order. On a match the stream stays positioned on that entry's data,
-        ' which the read loop below consumes.
-        Do
-            Entry = Zip.GetNextEntry()
-            If Entry Is Nothing Then
-                Exit Do
-            End If
-            If LCase(Entry.Name) = LCase(FileToExtract) Then
-                FileFound = True
-                Exit Do
-            End If
-        Loop
-        If FileFound AndAlso IsInsideFolder(Folder, FileToExtract) Then
-            Dim Buffer() As Byte
-            ' The last piece is the file name, so only the pieces before it are folders. Names are
-            ' split on backslash only.
-            Dim Dirs() As String = FileToExtract.Split("\")
-            Dim Dir As Short
-            Dim DirTemp As String
-            For Dir = 0 To Dirs.Length - 2
-                If Not System.IO.Directory.Exists(Folder & Dirs(Dir)) Then
-                    DirTemp = Folder
-                    ' Rebuilds the prefix up to this level, e.g. "a\b\c.txt" creates Folder+"a\"
-                    ' and then Folder+"a\b\".
-                    For C5 As Short = 0 To Dir
-                        DirTemp += Dirs(C5) & "\"
-                    Next
-                    System.IO.Directory.CreateDirectory(DirTemp)
-                End If
-            Next
-            If System.IO.File.Exists(Folder & FileToExtract) Then
-                Try
-                    System.IO.File.Delete(Folder & FileToExtract)
-                Catch ex As Exception
-                    Throw ex
-                End Try
-            End If
-            Dim Out As System.IO.FileStream = System.IO.File.Create(Folder & FileToExtract)
-            ' This local UnByte hides the field. ReDim makes a 2049-byte buffer, and the same
-            ' variable then holds each read count.
-            Dim UnByte As Short = 2048
-            ReDim Buffer(UnByte)
+        If _Password <> "" Then Zip.Password = _Password
+        Dim Out As System.IO.FileStream = Nothing
+        Try
+            ' Entries are read in order. On a match the stream stays positioned on that entry's data,
+            ' which the read loop below consumes.
             Do
-                ' Read returns only the current entry's bytes and 0 at its end, so this copies
-                ' exactly one file.
-                UnByte = Zip.Read(Buffer, 0, Buffer.Length)
-                If UnByte <= 0 Then Exit Do
-                Out.Write(Buffer, 0, UnByte)
+                Entry = Zip.GetNextEntry()
+                If Entry Is Nothing Then
+                    Exit Do
+                End If
+                If LCase(Entry.Name.Replace("/", "\")) = LCase(FileToExtract) Then
+                    FileFound = True
+                    Exit Do
+                End If
             Loop
-            Out.Close()
-        End If
-        Zip.Close()
+            If FileFound AndAlso IsInsideFolder(Folder, FileToExtract) Then
+                Dim Buffer() As Byte
+                ' The last piece is the file name, so only the pieces before it are folders. Names are
+                ' split on backslash only.
+                Dim Dirs() As String = FileToExtract.Split("\")
+                Dim Dir As Short
+                Dim DirTemp As String
+                For Dir = 0 To Dirs.Length - 2
+                    If Not System.IO.Directory.Exists(Folder & Dirs(Dir)) Then
+                        DirTemp = Folder
+                        ' Rebuilds the prefix up to this level, e.g. "a\b\c.txt" creates Folder+"a\"
+                        ' and then Folder+"a\b\".
+                        For C5 As Short = 0 To Dir
+                            DirTemp += Dirs(C5) & "\"
+                        Next
+                        System.IO.Directory.CreateDirectory(DirTemp)
+                    End If
+                Next
+                If System.IO.File.Exists(Folder & FileToExtract) Then
+                    Try
+                        System.IO.File.Delete(Folder & FileToExtract)
+                    Catch ex As Exception
+                        Throw ex
+                    End Try
+                End If
+                Out = System.IO.File.Create(Folder & FileToExtract)
+                ' This local UnByte hides the field. ReDim makes a 2049-byte buffer, and the same
+                ' variable then holds each read count.
+                Dim UnByte As Short = 2048
+                ReDim Buffer(UnByte)
+                Do
+                    ' Read returns only the current entry's bytes and 0 at its end, so this copies
+                    ' exactly one file.
+                    UnByte = Zip.Read(Buffer, 0, Buffer.Length)
+                    If UnByte <= 0 Then Exit Do
+                    Out.Write(Buffer, 0, UnByte)
+                Loop
+            End If
+        Finally
+            If Out IsNot Nothing Then Out.Close()
+            Zip.Close()
+        End Try
         RaiseEvent Fin()
     End Sub
     ''' <summary>
@@ -224,9 +234,10 @@ Public Class clsZip
         Dim Entry As ICSharpCode.SharpZipLib.Zip.ZipEntry
         Dim EntryName As String
         Dim Zip As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(System.IO.File.OpenRead(_Zip_File))
+        If _Password <> "" Then Zip.Password = _Password
         Entry = Zip.GetNextEntry()
         Do While Not Entry Is Nothing
-            EntryName = Entry.Name
+            EntryName = Entry.Name.Replace("/", "\")
             If Not IsInsideFolder(Folder, EntryName) Then
                 ' Advance before Continue, or the same entry is tested forever.
                 Entry = Zip.GetNextEntry()
@@ -244,6 +255,10 @@ Public Class clsZip
                     System.IO.Directory.CreateDirectory(CurDir)
                 End If
             Next
+            If Entry.IsDirectory Then
+                Entry = Zip.GetNextEntry()
+                Continue Do
+            End If
             If System.IO.File.Exists(Folder & EntryName) Then
                 Try
                     System.IO.File.Delete(Folder & EntryName)
@@ -286,9 +301,10 @@ Public Class clsZip
         Dim EntryName As String
         Dim VerifyFile As Boolean = False
         Dim Zip As New ICSharpCode.SharpZipLib.Zip.ZipInputStream(System.IO.File.OpenRead(_Zip_File))
+        If _Password <> "" Then Zip.Password = _Password
         Entry = Zip.GetNextEntry()
         Do While Not Entry Is Nothing
-            EntryName = Entry.Name
+            EntryName = Entry.Name.Replace("/", "\")
             VerifyFile = False
             For Exclude = 0 To ExcludeFiles.Length - 1
                 If LCase(EntryName) = LCase(ExcludeFiles(Exclude)) Then
@@ -296,7 +312,7 @@ Public Class clsZip
                     Exit For
                 End If
             Next
-            If Not VerifyFile AndAlso IsInsideFolder(Folder, EntryName) Then
+            If Not VerifyFile AndAlso Not Entry.IsDirectory AndAlso IsInsideFolder(Folder, EntryName) Then
                 Dim Dirs() As String = EntryName.Split("\")
                 Dim Dir As Short
                 Dim CurDir As String = Folder
