@@ -76,12 +76,14 @@ Public Class exportToFileBrain
         Dim _gestionUsuarios As New gestionUsuariosBrain
         File.WriteAllText(usersPath, objectToString(_gestionUsuarios.getListOfUsers))
 
-        ' The old archive is removed first, and any error from the delete is ignored. If the file
-        ' survives, the Exists check skips the archive, and no archive is made and no error
-        ' raised.
+        ' The old archive is removed first. An error from the delete is ignored unless the file
+        ' survives, in which case the error is raised and no archive is made.
         Try
             File.Delete(fullDestinationPath)
         Catch ex As Exception
+            If File.Exists(fullDestinationPath) Then
+                Throw
+            End If
         End Try
         If File.Exists(fullDestinationPath) = False Then
             Dim zip As New clsZip(fullDestinationPath, "")
