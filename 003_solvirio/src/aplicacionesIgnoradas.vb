@@ -61,6 +61,10 @@ Public Class aplicacionesIgnoradas
             ' Brain compares names exactly, so they are normalised here. Example: "Notepad"
             ' becomes "notepad.exe".
             Dim appName As String = textBoxes(0).Text.ToLower
+            If String.IsNullOrWhiteSpace(appName) Then
+                sender.Close()
+                Return
+            End If
             If Not appName.EndsWith(".exe") Then appName += ".exe"
             brain.addIgnoredApp(appName)
             sender.Close()

@@ -69,6 +69,10 @@ Public Class filtros
             ' and match the entries from the typical-extensions menu in the case-sensitive
             ' duplicate check.
             Dim ext As String = textBoxes(0).Text.ToLower()
+            If String.IsNullOrWhiteSpace(ext) Then
+                sender.Close()
+                Return
+            End If
 
             If Not ext.StartsWith(".") Then
                 ext = "." + ext
@@ -83,6 +87,10 @@ Public Class filtros
 
         ElseIf sender.Equals(alertEscribirExtensionListanegraManualmente) Then
             Dim ext As String = textBoxes(0).Text.ToLower()
+            If String.IsNullOrWhiteSpace(ext) Then
+                sender.Close()
+                Return
+            End If
 
             If Not ext.StartsWith(".") Then
                 ext = "." + ext
