@@ -146,9 +146,9 @@ Public Class gestionarUsuariosWindows
             dtCaducidadCuenta.Enabled = True
             dtCaducidadCuenta.Value = CDate(user.properties.AccountExpirationDate)
         Else
-            ' Nothing here is the Date default, which btnAplicar_Click reads as "no expiration
-            ' date to write".
-            dtCaducidadCuenta.Value = Nothing
+            ' MinDate here is the picker's lowest date, which btnAplicar_Click reads as "no
+            ' expiration date to write".
+            dtCaducidadCuenta.Value = dtCaducidadCuenta.MinDate
         End If
 
         cbPuedeCambiarPwd.Checked = Not user.properties.UserCannotChangePassword
@@ -368,7 +368,7 @@ Public Class gestionarUsuariosWindows
         selectedUser.properties.PasswordNotRequired = Not cbContraseñaObligatoria.Checked
         selectedUser.properties.PasswordNeverExpires = cbNuncaExpira.Checked
 
-        If dtCaducidadCuenta.Value <> Nothing Then
+        If dtCaducidadCuenta.Value <> dtCaducidadCuenta.MinDate Then
             selectedUser.properties.AccountExpirationDate = dtCaducidadCuenta.Value
         End If
 
