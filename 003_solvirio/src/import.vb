@@ -31,6 +31,11 @@ Public Class import
     End Sub
 
     Private Sub btnCancel_Click(sender As System.Object, e As System.EventArgs) Handles btnCancel.Click
+        ' Nothing was imported, so only the extracted bundle is removed; no restart is flagged.
+        Try
+            IO.Directory.Delete(brain.tempPath, True)
+        Catch ex As Exception
+        End Try
         Me.Close()
     End Sub
 
