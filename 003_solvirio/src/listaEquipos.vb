@@ -92,7 +92,7 @@ Public Class listaEquipos
         For i As Integer = 0 To Me.lvEquipos.Items.Count - 1
             Me.lvEquipos.SetItemChecked(i, Me.cbselectall.Checked)
         Next
-        Me.btnExportar.Enabled = (Me.lvEquipos.Items.Count > 0)
+        Me.btnExportar.Enabled = Me.verifyCanImportSomething()
     End Sub
 
     'FUNCIONES NECESARIAS PARA LA INTERACCION CON EL HILO EN QUE SE EJECUTA LA EXPORTACION. (DE TIPO INVOCAR (INVOKE))
