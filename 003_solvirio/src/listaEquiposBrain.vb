@@ -55,6 +55,7 @@ Public Class listaEquiposBrain
     Function exportarConfiguracion(ByVal plistaEquipos As List(Of String), ByVal exportaAplicaciones As Boolean, ByVal exportaFicheros As Boolean, ByVal exportaInternet As Boolean) As Boolean
         Try
             Dim currentStep As Integer = 0
+            Dim exportacionCompleta As Boolean = True
             ' In VB, negating True gives 1, so iStep counts the selected options. Example:
             ' internet and applications selected, files not, gives 1 + 1 + 0 = 2; with three
             ' target computers maxSteps is 6.
@@ -63,8 +64,8 @@ Public Class listaEquiposBrain
 
             For Each _equipo In plistaEquipos
                 ' A failure on one computer abandons the rest of its steps and moves on to the
-                ' next computer. Progress then stops short of maxSteps, and the method still
-                ' returns True.
+                ' next computer. Progress then stops short of maxSteps, the error is logged and
+                ' the method returns False.
                 Try
                     'Exportar restricciones de Internet
                     If exportaInternet = True Then
@@ -137,11 +138,12 @@ Public Class listaEquiposBrain
                     System.Threading.Thread.Sleep(200)
 
                 Catch ex As Exception
-                    'do nothing
+                    log.Anotacion(ex)
+                    exportacionCompleta = False
                 End Try
             Next
 
-            Return True
+            Return exportacionCompleta
         Catch ex As Exception
             ' Reached only for errors outside the per-computer block, such as plistaEquipos being
             ' Nothing.
