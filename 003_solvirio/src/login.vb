@@ -6,6 +6,10 @@ Public Class login
 
     Public Property brain As New loginBrain
     Public Property authenticationMode As sqlAuthenticationMode = sqlAuthenticationMode.sqlServer
+    Private connServidor As String
+    Private connRoot As String
+    Private connUsuario As String
+    Private connPassword As String
 
 
     Public Sub New()
@@ -79,6 +83,10 @@ Public Class login
         Panel2.Enabled = False
         Panel3.Visible = True
         txtProgress.Text = My.Resources.defaults.login_conectando
+        connServidor = txtServidor.Text
+        connRoot = txtRoot.Text
+        connUsuario = txtUsuario.Text
+        connPassword = txtPassword.Text
         'in a thread
         Dim t As System.Threading.Thread = New Threading.Thread(AddressOf connectToDatabase)
         t.Start()
@@ -87,7 +95,7 @@ Public Class login
 
 
     Private Sub connectToDatabase()
-        Me.brain.connectToDatabase(txtServidor.Text, "solvirioDB", txtRoot.Text, Me.authenticationMode, txtUsuario.Text, txtPassword.Text)
+        Me.brain.connectToDatabase(connServidor, "solvirioDB", connRoot, Me.authenticationMode, connUsuario, connPassword)
     End Sub
 
 
