@@ -132,15 +132,17 @@ Partial Public Class main
             ' Eliminamos el contenido anterior del combobox
             cbEquipos.Items.Clear()
 
-            Dim pcs As List(Of String) = resumenBrain.listaEquipos
+            Dim todos As List(Of String) = New List(Of String)(resumenBrain.listaEquipos)
+            Dim pcs As List(Of String) = New List(Of String)(todos)
             ' Computers in listaEquiposIgnorados are dropped from the list before display.
             pcs.RemoveAll(Function(pc As String) Me.resumenBrain.listaEquiposIgnorados.Contains(pc))
             ' The local computer is always offered, even if it is in the ignored list.
             ' listaEquipos is written back only when the local name had to be added, and then the
-            ' filtered list is what gets stored.
+            ' full list, ignored computers included, is what gets stored.
             If Not pcs.Contains(My.Computer.Name) Then
                 pcs.Add(My.Computer.Name)
-                Me.resumenBrain.listaEquipos = pcs
+                If Not todos.Contains(My.Computer.Name) Then todos.Add(My.Computer.Name)
+                Me.resumenBrain.listaEquipos = todos
             End If
 
             cbEquipos.Items.AddRange(pcs.ToArray)
