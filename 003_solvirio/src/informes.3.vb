@@ -83,8 +83,10 @@ Partial Public Class informes
 
             e.Item = applicationListViewItem
         Catch ex As Exception
-            ' A failure while building any single item empties the whole list, not just that row.
-            lvAplicaciones.VirtualListSize = 0
+            ' A failure while building an item shows its message in that row only.
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 
@@ -156,7 +158,9 @@ Partial Public Class informes
 
             e.Item = encryptionReportListViewItem
         Catch ex As Exception
-            lvCifrados.VirtualListSize = 0
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 
@@ -232,7 +236,9 @@ Partial Public Class informes
 
             e.Item = fileReportLisVewItem
         Catch ex As Exception
-            lvFicheros.VirtualListSize = 0
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 
@@ -306,7 +312,9 @@ Partial Public Class informes
 
             e.Item = internetReportListViewItem
         Catch ex As Exception
-            lvInternet.VirtualListSize = 0
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 

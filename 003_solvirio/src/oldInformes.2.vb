@@ -93,7 +93,9 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            lvAplicaciones.VirtualListSize = 0
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 
@@ -133,7 +135,9 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            lvCifrados.VirtualListSize = 0
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 
@@ -181,7 +185,9 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            lvFicheros.VirtualListSize = 0
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 
@@ -237,7 +243,7 @@ Partial Public Class oldInformes
                 Dim culInfo As CultureInfo = CultureInfo.InvariantCulture
                 ' The quoted separators are matched literally, so _hora must have exactly
                 ' four-digit year, two-digit month, day, 24-hour hour, minute and second, or
-                ' ParseExact throws and the catch below empties the list.
+                ' ParseExact throws and the catch below shows the error in this row.
                 Dim dateFormat = "yyyy'-'MM'-'dd HH':'mm':'ss"
 
 
@@ -248,7 +254,9 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            lvInternet.VirtualListSize = 0
+            Dim lVErr As New ListViewItem
+            lVErr.Text = ex.Message
+            e.Item = lVErr
         End Try
     End Sub
 
