@@ -85,7 +85,7 @@ Partial Public Class informes
     End Sub
 
     Private Sub ficherosExportarExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ficherosExportarExcel.Click
-        exportarInforme(brain.getFileReportDataTable(ficherosTbFichero.Text, fecha(ficherosDtDesde, ficherosCbFecha), fecha(ficherosDtHasta, ficherosCbFecha), ficherosTbTipo.Text, ficherostbequipo.Text, ficherosTbEquipoAccedido.Text, ficherosTbProgramaUsado.Text), "informe accesos ficheros.xls")
+        exportarInforme(brain.getFileReportDataTable(ficherosTbFichero.Text, fecha(ficherosDtDesde, ficherosCbFecha), fecha(ficherosDtHasta, ficherosCbFecha), ficherosTbTipo.Text, ficherostbequipo.Text, ficherosTbEquipoAccedido.Text, ficherosTbProgramaUsado.Text, ficherosTbUsuario.Text), "informe accesos ficheros.xls")
     End Sub
 
     Private Sub internetExportarExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles internetExportarExcel.Click

@@ -23,8 +23,8 @@ Public Class informesBrain
         Return DAL.DAL.defaultConnection.getApplicationReportDT(userFilter, processFilter, pcFilter, startDateFrom, startDateTo)
     End Function
 
-    Shadows Function getFileReportDataTable(Optional ByVal nameFilter As String = "", Optional ByVal dateFilterFrom As Date = Nothing, Optional ByVal dateFilterTo As Date = Nothing, Optional ByVal typeFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal pcAccessedFilter As String = "", Optional ByVal programUsedFilter As String = "") As DataTable
-        Return DAL.DAL.defaultConnection.getFileReportDT(nameFilter, dateFilterFrom, dateFilterTo, typeFilter, pcFilter, pcAccessedFilter, programUsedFilter, "")
+    Shadows Function getFileReportDataTable(Optional ByVal nameFilter As String = "", Optional ByVal dateFilterFrom As Date = Nothing, Optional ByVal dateFilterTo As Date = Nothing, Optional ByVal typeFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal pcAccessedFilter As String = "", Optional ByVal programUsedFilter As String = "", Optional ByVal userFilter As String = "") As DataTable
+        Return DAL.DAL.defaultConnection.getFileReportDT(nameFilter, dateFilterFrom, dateFilterTo, typeFilter, pcFilter, pcAccessedFilter, programUsedFilter, userFilter)
     End Function
 
     Shadows Function getEncryptionReportDataTable(Optional ByVal userFilter As String = "", Optional ByVal fileFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal startDateFrom As Date = Nothing, Optional ByVal startDateTo As Date = Nothing) As DataTable

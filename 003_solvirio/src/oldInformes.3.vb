@@ -429,7 +429,7 @@ Partial Public Class oldInformes
             End If
 
             ' cargar los datos en un datatable, llamando a la función auxiliar 
-            Dim dsTabla As DataTable = brain.getFileReportDataTable(ficherosTbFichero.Text, desde, hasta, ficherosTbTipo.Text, ficherosTbEquipo.Text, ficherosTbEquipoAccedido.Text, ficherosTbProgramaUsado.Text)
+            Dim dsTabla As DataTable = brain.getFileReportDataTable(ficherosTbFichero.Text, desde, hasta, ficherosTbTipo.Text, ficherosTbEquipo.Text, ficherosTbEquipoAccedido.Text, ficherosTbProgramaUsado.Text, ficherosTbUsuario.Text)
 
             ' crear un cuadro de diálogo para guardar
             Dim dialogo As SaveFileDialog = New SaveFileDialog

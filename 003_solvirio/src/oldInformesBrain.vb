@@ -50,10 +50,8 @@ Public Class oldInformesBrain
     Function getEncryptionReportDataTable(Optional ByVal userFilter As String = "", Optional ByVal fileFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal startDateFrom As Date = Nothing, Optional ByVal startDateTo As Date = Nothing) As DataTable
         Return connection.getOldEncryptionReportDT(userFilter, fileFilter, pcFilter, startDateFrom, startDateTo)
     End Function
-    Function getFileReportDataTable(Optional ByVal nameFilter As String = "", Optional ByVal dateFilterFrom As Date = Nothing, Optional ByVal dateFilterTo As Date = Nothing, Optional ByVal typeFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal pcAccessedFilter As String = "", Optional ByVal programUsedFilter As String = "") As DataTable
-        ' The user filter is always passed as an empty string, so this table is never narrowed by
-        ' user.
-        Return connection.getOldFileReportDT(nameFilter, dateFilterFrom, dateFilterTo, typeFilter, pcFilter, pcAccessedFilter, programUsedFilter, "")
+    Function getFileReportDataTable(Optional ByVal nameFilter As String = "", Optional ByVal dateFilterFrom As Date = Nothing, Optional ByVal dateFilterTo As Date = Nothing, Optional ByVal typeFilter As String = "", Optional ByVal pcFilter As String = "", Optional ByVal pcAccessedFilter As String = "", Optional ByVal programUsedFilter As String = "", Optional ByVal userFilter As String = "") As DataTable
+        Return connection.getOldFileReportDT(nameFilter, dateFilterFrom, dateFilterTo, typeFilter, pcFilter, pcAccessedFilter, programUsedFilter, userFilter)
     End Function
     Function getInternetReportDataTable(Optional ByVal url As String = "", Optional ByVal host As String = "", Optional ByVal referer As String = "", Optional ByVal ip As String = "", Optional ByVal usuario As String = "", Optional ByVal equipo As String = "", Optional ByVal tipoUsuario As String = "", Optional ByVal fechaDesde As Date = Nothing, Optional ByVal fechaHasta As Date = Nothing) As DataTable
         Return connection.getInternetReportDT(url, host, referer, ip, usuario, equipo, tipoUsuario, fechaDesde, fechaHasta)
