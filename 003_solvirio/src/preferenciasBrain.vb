@@ -81,7 +81,7 @@ Public Class preferenciasBrain
             ' OpenSubKey returns Nothing when the path is missing. The resulting exception is
             ' caught and logged, and no value is written.
             Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            key.CreateSubKey(campo)
+            key.CreateSubKey(campo).Close()
             key.Close()
             key = Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
             key.SetValue(campo, valor)
@@ -94,12 +94,12 @@ Public Class preferenciasBrain
     Private Sub deleteRegistryValue(ByVal campo As String, ByVal rutaRegedit As String)
         Try
             Dim key As RegistryKey = Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            key.CreateSubKey(campo)
+            key.DeleteSubKey(campo, False)
             key.Close()
             key = Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            ' DeleteValue throws when the value is absent, so removing a notice that was never set
-            ' only produces a log entry.
-            key.DeleteValue(campo)
+            ' DeleteValue is told not to throw when the value is absent, so removing a notice that
+            ' was never set does nothing.
+            key.DeleteValue(campo, False)
             key.Close()
         Catch ex As Exception
             log.Anotacion(ex)
