@@ -43,6 +43,7 @@ Public Class programarEnvioResumen
         c.enabled = cbEnabled.Checked
         ' The designer limits the interval to 1 to 14 days.
         c.intervaloDias = NumericUpDown1.Value
+        c.fechaUltimoEnvio = config.fechaUltimoEnvio
         c.remitente = "soporte@correo.example"
         c.SMTPUsuario = "soporte@correo.example"
         c.SMTPContrasena = "SMTP_PASSWORD_PLACEHOLDER"
