@@ -68,8 +68,15 @@ Public Class programarInformes
 
     Private Sub btnAplicar_Click(sender As Object, e As EventArgs) Handles btnAplicar.Click
 
+        If tbContrasenaCifrado.Text <> tbConfirmarContrasenaCifrado.Text Then
+            MessageBox.Show(My.Resources.defaults.manage_Users_msg10)
+            tbConfirmarContrasenaCifrado.Focus()
+            Return
+        End If
+
         Dim db As New fenviRia.sendMailReportConfig
 
+        db.fechaUltimoEnvio = config.fechaUltimoEnvio
         db.CifradoContrasena = tbContrasenaCifrado.Text
         db.destinatario = tbDestinatario.Text
         db.enabled = cbEnabled.Checked
