@@ -43,6 +43,8 @@ Imports System.DirectoryServices.AccountManagement
                 Return properties.IsMemberOf(_group)
             Catch ex As Exception
                 Return False
+            Finally
+                principalCtx.Dispose()
             End Try
 
         End Get
@@ -54,15 +56,18 @@ Imports System.DirectoryServices.AccountManagement
                 principalCtx = New PrincipalContext(ContextType.Machine)
             End If
 
-            Dim isAdmin As GroupPrincipal = GroupPrincipal.FindByIdentity(principalCtx, "S-1-5-32-544")
-            If value = True Then
-                isAdmin.Members.Add(properties)
-            Else
-                isAdmin.Members.Remove(properties)
-            End If
+            Using principalCtx
+                Using isAdmin As GroupPrincipal = GroupPrincipal.FindByIdentity(principalCtx, "S-1-5-32-544")
+                    If value = True Then
+                        isAdmin.Members.Add(properties)
+                    Else
+                        isAdmin.Members.Remove(properties)
+                    End If
 
-            ' Membership changes take effect only when saved.
-            isAdmin.Save()
+                    ' Membership changes take effect only when saved.
+                    isAdmin.Save()
+                End Using
+            End Using
 
         End Set
 

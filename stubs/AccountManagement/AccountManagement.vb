@@ -24,6 +24,7 @@ Namespace Global.System.DirectoryServices.AccountManagement
     End Enum
 
     Public Class PrincipalContext
+        Implements IDisposable
         Public ReadOnly Property ContextType As ContextType
 
         Public Sub New(ByVal contextType As ContextType)
@@ -47,9 +48,14 @@ Namespace Global.System.DirectoryServices.AccountManagement
                 k.SetValue("Groups", New String() {ADMINISTRATORS})
             End Using
         End Sub
+
+        ''' <summary>Each call opens and closes its own registry keys, so nothing is left to release.</summary>
+        Public Sub Dispose() Implements IDisposable.Dispose
+        End Sub
     End Class
 
     Public MustInherit Class Principal
+        Implements IDisposable
         Public Property Context As PrincipalContext
         Public Property Name As String
         Public Property Sid As SecurityIdentifier
@@ -84,6 +90,9 @@ Namespace Global.System.DirectoryServices.AccountManagement
 
         Public Sub Delete()
             Registry.LocalMachine.DeleteSubKeyTree(keyPath, False)
+        End Sub
+
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 
