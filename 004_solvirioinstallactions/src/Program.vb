@@ -81,9 +81,9 @@ Module start_installactions
                         End If
 
                         parameterKey = line.Split("=")(0)
-                        ' Only the text between the first and second "=" is kept, so a value
-                        ' containing "=" is cut short.
-                        parameterValue = line.Split("=")(1)
+                        ' Everything after the first "=" is kept, so a value may itself
+                        ' contain "=".
+                        parameterValue = line.Substring(line.IndexOf("=") + 1)
 
                         ' Keys match regardless of case. For the yes/no keys only "false" in any
                         ' case changes the default of True.
@@ -168,7 +168,7 @@ Module start_installactions
 
     Private Sub writeLog(ByVal msg As String)
         Try
-            IO.File.AppendAllText("C:\solvirio_log.txt" + vbCrLf, msg)
+            IO.File.AppendAllText("C:\solvirio_log.txt", msg + vbCrLf)
         Catch ex As Exception
 
         End Try
