@@ -6,6 +6,7 @@ Public Class alertViewForm
 
         Me.InitializeComponent()
 
+        Me.Text = title
 
         Dim top As Integer = 15
 
@@ -58,6 +59,9 @@ Public Class alertViewForm
         ' has height.
         If rows < 1 Then rows = 1
 
+        'Add the height of the extra message rows to form height
+        Me.Size = New Size(Me.Size.Width, Me.Size.Height + top * (rows - 1))
+
         msg.Size = New Point(Me.Size.Width - 10, top * rows)
         msg.Location = New Point(left, padding)
 
@@ -73,12 +77,12 @@ Public Class alertViewForm
             label.Text = f
             label.AutoSize = False
             label.Size = New Point(Me.Size.Width, top)
-            label.Location = New Point(left, (index * topField))
+            label.Location = New Point(left, (index * topField) + top * (rows - 1))
             Me.panel.Controls.Add(label)
 
             Dim textBox = New TextBox()
             textBox.Size = New Size(Me.Size.Width - (left * 4), textBox.Size.Height)
-            textBox.Location = New Point(left, (index * topField + textBoxMarginTop))
+            textBox.Location = New Point(left, (index * topField + textBoxMarginTop) + top * (rows - 1))
             Me.panel.Controls.Add(textBox)
             ' The order matches textFields, which is the order didAccept receives.
             Me.textBoxes.Add(textBox)
