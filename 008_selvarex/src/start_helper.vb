@@ -29,7 +29,10 @@ Module start_helper
             ' running for the same user.
             If getProcessOwner(proceso.Id) = My.User.Name Then runningInstances += 1
         Next
-        If runningInstances > 1 Then Application.Exit()
+        If runningInstances > 1 Then
+            Application.Exit()
+            Return
+        End If
         timerStart.Stop()
         timerStart.Enabled = False
         ' Dropped after the first tick so the start actions run only once.
@@ -53,6 +56,7 @@ Module start_helper
             Try
                 Process.Start(solvirioSettings.localSettings.rutaPrograma & "obvaVio.exe")
             Catch ex As Exception
+                solvirioSettings.log.Anotacion(ex)
             End Try
         End If
         Dim helper As New helper
@@ -99,10 +103,18 @@ Module start_helper
 
     Sub unhandledExceptionHandler(ByVal sender As Object, ByVal args As UnhandledExceptionEventArgs)
         solvirioSettings.log.Anotacion(args.ExceptionObject)
-        ' Kills every process with this name, this one included, not only this user's.
+        ' Kills this user's processes with this name, this one last.
+        Dim currentId As Integer = Process.GetCurrentProcess().Id
         For Each proceso As Process In Process.GetProcessesByName("selvaRex")
-            proceso.Kill()
+            If proceso.Id <> currentId AndAlso getProcessOwner(proceso.Id) = My.User.Name Then
+                Try
+                    proceso.Kill()
+                Catch ex As Exception
+                    solvirioSettings.log.Anotacion(ex)
+                End Try
+            End If
         Next
+        Process.GetCurrentProcess().Kill()
     End Sub
 
 End Module
