@@ -48,6 +48,7 @@ Public MustInherit Class DAL
     ''' <returns>An instance that implements the methods to access the database when there is at least one db version.</returns>
     ''' <remarks>The returned class depends on the localSettings.sqlMode.</remarks>
     Public Shared Function defaultConnection() As DAL
+        RemoveHandler AppDomain.CurrentDomain.UnhandledException, AddressOf unhandledExceptionHandler
         AddHandler AppDomain.CurrentDomain.UnhandledException, AddressOf unhandledExceptionHandler
         If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqlServer) Then
             Return New sqlServerDAL()
@@ -178,10 +179,12 @@ Public MustInherit Class DAL
     Private Sub addParameter(ByRef comando As DbCommand, ByVal name As String, ByVal value As String, ByVal type As SqlDbType)
         If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqlServer) Then
             comando.Parameters.Add(New SqlParameter(name, value))
-            comando.Parameters.Item(name).DbType = type
+            comando.Parameters.Item(name).DbType = New SqlParameter(name, type).DbType
+            If type = SqlDbType.Bit Then comando.Parameters.Item(name).Value = CBool(value)
         ElseIf (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqllite) Then
             comando.Parameters.Add(New SQLiteParameter(name, value))
-            comando.Parameters.Item(name).DbType = type
+            comando.Parameters.Item(name).DbType = New SqlParameter(name, type).DbType
+            If type = SqlDbType.Bit Then comando.Parameters.Item(name).Value = CBool(value)
         End If
     End Sub
 
@@ -460,9 +463,9 @@ Public MustInherit Class DAL
                 Using reader
                     ds.Tables(0).Load(reader)
                 End Using
-                Dim filtro = "accUsu LIKE '%" & userFilter & "%' AND accPro LIKE '%" & fileFilter & "%' "
+                Dim filtro = "accUsu LIKE '%" & escapeLikeFilterValue(userFilter) & "%' AND accPro LIKE '%" & escapeLikeFilterValue(fileFilter) & "%' "
                 If pcFilter <> "" Then
-                    filtro = filtro & "AND accEqu = '" & pcFilter & "'"
+                    filtro = filtro & "AND accEqu = '" & pcFilter.Replace("'", "''") & "'"
                 End If
                 Return getFilteredDataTable(table, filtro)
             Catch ex As Exception
@@ -584,7 +587,7 @@ Public MustInherit Class DAL
                     modo = aplicacion.modoMonitorizacion.modo113
                 End If
                 Dim app As New aplicacion(CStr(row("proNom")), computerName, modo, CBool(row("proMonitorizar")))
-                app.id = CShort(row("proId"))
+                app.id = CInt(row("proId"))
                 apps.Add(app)
             Next
             Return apps
@@ -621,7 +624,7 @@ Public MustInherit Class DAL
     Public Function updateApplicationAccess(ByVal processId As String, ByVal closeDate As DateTime) As Boolean
         Using connection = getSqlConnection()
             Dim comando As DbCommand = getNewSqlCommandObject(connection)
-            comando.CommandText = "UPDATE accesos SET accFecFin=@fecFin WHERE accPID=@id;"
+            comando.CommandText = "UPDATE accesos SET accFecFin=@fecFin WHERE accId=(SELECT MAX(accId) FROM accesos WHERE accPID=@id);"
             Try
                 addParameter(comando, "@fecFin", formatDateToYyMmDdString(closeDate), SqlDbType.VarChar)
                 addParameter(comando, "@id", processId, SqlDbType.VarChar)
@@ -650,9 +653,9 @@ Public MustInherit Class DAL
                 Using reader
                     ds.Tables(0).Load(reader)
                 End Using
-                Dim filtro = "accUsu LIKE '%" & userFilter & "%' AND accPro LIKE '%" & processFilter & "%' "
+                Dim filtro = "accUsu LIKE '%" & escapeLikeFilterValue(userFilter) & "%' AND accPro LIKE '%" & escapeLikeFilterValue(processFilter) & "%' "
                 If pcFilter <> "" Then
-                    filtro = filtro & "AND accEqu = '" & pcFilter & "'"
+                    filtro = filtro & "AND accEqu = '" & pcFilter.Replace("'", "''") & "'"
                 End If
                 Return getFilteredDataTable(table, filtro)
             Catch ex As Exception
@@ -778,7 +781,7 @@ Public MustInherit Class DAL
                 addParameter(comando, "@pc2", "%" & pcFilter & "%", SqlDbType.VarChar)
             End If
             If startDateFrom <> DateTime.MinValue Then
-                comando.CommandText &= "AND accFecIni >= '" & startDateFrom.ToString() & "' AND accFecIni <= '" & startDateTo.AddDays(1).ToString() & "' "
+                comando.CommandText &= "AND accFecIni >= '" & formatDateToYyMmDdString(startDateFrom) & "' AND accFecIni <= '" & formatDateToYyMmDdString(startDateTo.AddDays(1)) & "' "
             End If
             comando.CommandText &= "ORDER BY accId desc"
             Try
@@ -828,7 +831,7 @@ Public MustInherit Class DAL
                 addParameter(comando, "@nom", "%" & nameFilter & "%", SqlDbType.VarChar)
             End If
             If dateFilterFrom <> DateTime.MinValue Then
-                comando.CommandText &= "AND ficFec >= '" & dateFilterFrom.ToString() & "' AND ficFec <= '" & dateFilterTo.AddDays(1).ToString() & "' "
+                comando.CommandText &= "AND ficFec >= '" & formatDateToYyMmDdString(dateFilterFrom) & "' AND ficFec <= '" & formatDateToYyMmDdString(dateFilterTo.AddDays(1)) & "' "
             End If
             If typeFilter <> "" Then
                 comando.CommandText &= "AND ficTip LIKE @tip "
@@ -908,7 +911,7 @@ Public MustInherit Class DAL
                 addParameter(comando, "@equ", "%" & pcFilter & "%", SqlDbType.VarChar)
             End If
             If startDateFrom <> DateTime.MinValue Then
-                comando.CommandText &= "AND accFecIni >= '" & startDateFrom.ToString() & "' AND accFecIni <= '" & startDateTo.AddDays(1).ToString() & "' "
+                comando.CommandText &= "AND accFecIni >= '" & formatDateToYyMmDdString(startDateFrom) & "' AND accFecIni <= '" & formatDateToYyMmDdString(startDateTo.AddDays(1)) & "' "
             End If
             comando.CommandText &= "ORDER BY accId desc"
             Try
@@ -1208,6 +1211,7 @@ Public MustInherit Class DAL
                 End If
                 Return applicationPermissionForUser.granted
             Catch ex As Exception
+                log.Anotacion(ex)
                 Return applicationPermissionForUser.granted
             End Try
         End Using
@@ -1230,9 +1234,9 @@ Public MustInherit Class DAL
                 Using reader
                     ds.Tables(0).Load(reader)
                 End Using
-                Dim filtro = "ficNom LIKE '%" & nameFilter & "%' AND ficTip LIKE '%" & typeFilter & "%' AND ficIpOrigen LIKE '%" & pcAccessedFilter & "%' AND ficPrograma LIKE '%" & programUsedFilter & "%' AND ficUsu LIKE '%" & userFilter & "%' "
+                Dim filtro = "ficNom LIKE '%" & escapeLikeFilterValue(nameFilter) & "%' AND ficTip LIKE '%" & escapeLikeFilterValue(typeFilter) & "%' AND ficIpOrigen LIKE '%" & escapeLikeFilterValue(pcAccessedFilter) & "%' AND ficPrograma LIKE '%" & escapeLikeFilterValue(programUsedFilter) & "%' AND ficUsu LIKE '%" & escapeLikeFilterValue(userFilter) & "%' "
                 If pcFilter <> "" Then
-                    filtro = filtro & "AND ficIp = '" & pcFilter & "'"
+                    filtro = filtro & "AND ficIp = '" & pcFilter.Replace("'", "''") & "'"
                 End If
                 Return getFilteredDataTable(table, filtro)
             Catch ex As Exception
@@ -1512,43 +1516,43 @@ Public MustInherit Class DAL
             Dim filtro As String = "1=1 "
             Dim filtroSql As String = "1=1 "
             If url <> "" Then
-                filtro = filtro & "AND (url LIKE '%" & url & "%' "
+                filtro = filtro & "AND (url LIKE '%" & escapeLikeFilterValue(url) & "%' "
                 filtro &= "OR url LIKE '%encrypted_%') "
                 filtroSql &= "AND (url LIKE @url OR url LIKE '%encrypted_%') "
                 addParameter(comando, "@url", "%" & url & "%", SqlDbType.VarChar)
             End If
             If referer <> "" Then
-                filtro = filtro & "AND (referer LIKE '%" & referer & "%' "
+                filtro = filtro & "AND (referer LIKE '%" & escapeLikeFilterValue(referer) & "%' "
                 filtro &= "OR referer LIKE '%encrypted_%') "
                 filtroSql &= "AND (referer LIKE @ref OR referer LIKE '%encrypted_%') "
                 addParameter(comando, "@ref", "%" & referer & "%", SqlDbType.VarChar)
             End If
             If host <> "" Then
-                filtro = filtro & "AND (host LIKE '%" & host & "%' "
+                filtro = filtro & "AND (host LIKE '%" & escapeLikeFilterValue(host) & "%' "
                 filtro &= "OR host LIKE '%encrypted_%') "
                 filtroSql &= "AND (host LIKE @host OR host LIKE '%encrypted_%') "
                 addParameter(comando, "@host", "%" & host & "%", SqlDbType.VarChar)
             End If
             If ip <> "" Then
-                filtro = filtro & "AND (ip LIKE '%" & ip & "%' "
+                filtro = filtro & "AND (ip LIKE '%" & escapeLikeFilterValue(ip) & "%' "
                 filtro &= "OR ip LIKE '%encrypted_%') "
                 filtroSql &= "AND (ip LIKE @ip OR ip LIKE '%encrypted_%') "
                 addParameter(comando, "@ip", "%" & ip & "%", SqlDbType.VarChar)
             End If
             If usuario <> "" Then
-                filtro = filtro & "AND (usuario LIKE '%" & usuario & "%' "
+                filtro = filtro & "AND (usuario LIKE '%" & escapeLikeFilterValue(usuario) & "%' "
                 filtro &= "OR usuario LIKE '%encrypted_%') "
                 filtroSql &= "AND (usuario LIKE @usu OR usuario LIKE '%encrypted_%') "
                 addParameter(comando, "@usu", "%" & usuario & "%", SqlDbType.VarChar)
             End If
             If equipo <> "" Then
-                filtro = filtro & "AND (equipo = '" & equipo & "' "
+                filtro = filtro & "AND (equipo = '" & equipo.Replace("'", "''") & "' "
                 filtro &= "OR equipo LIKE '%encrypted_%') "
                 filtroSql &= "AND (equipo = @equipo OR equipo LIKE '%encrypted_%') "
                 addParameter(comando, "@equipo", equipo, SqlDbType.VarChar)
             End If
             If tipoUsuario <> "" Then
-                filtro = filtro & "AND tipoUsuario LIKE '%" & tipoUsuario & "%' "
+                filtro = filtro & "AND tipoUsuario LIKE '%" & escapeLikeFilterValue(tipoUsuario) & "%' "
                 filtroSql &= "AND tipoUsuario LIKE @tipousu "
                 addParameter(comando, "@tipousu", "%" & tipoUsuario & "%", SqlDbType.VarChar)
             End If
@@ -1686,6 +1690,19 @@ Public MustInherit Class DAL
 
     Private Function formatDateToYyMmDdString(ByVal pdate As DateTime) As String
         Return pdate.ToString("yyyy'-'MM'-'dd HH':'mm':'ss")
+    End Function
+
+    Private Function escapeLikeFilterValue(ByVal value As String) As String
+        If value Is Nothing Then Return value
+        Dim sb As New System.Text.StringBuilder()
+        For Each c As Char In value
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString().Replace("'", "''")
     End Function
 
 End Class
