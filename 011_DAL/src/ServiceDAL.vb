@@ -13,9 +13,7 @@ Public Class ServiceDAL
         Return New ServiceDAL
     End Function
     Public Shared Function getSqlCommandObject(ByVal connection As DbConnection) As DbCommand
-        If _command Is Nothing Then
-            _command = New SqlClient.SqlCommand("", connection)
-        End If
+        Dim _command As DbCommand = New SqlClient.SqlCommand("", connection)
 
         _command.Connection = connection
 
@@ -52,8 +50,8 @@ Public Class ServiceDAL
         Return conn
     End Function
     Private Sub addParameter(ByRef comando As DbCommand, ByVal name As String, ByVal value As String, ByVal type As SqlDbType)
-        comando.Parameters.Add(New SqlClient.SqlParameter(name, value))
-        comando.Parameters(name).DbType = type
+        comando.Parameters.Add(New SqlClient.SqlParameter(name, If(type = SqlDbType.Bit, CObj(CBool(value)), value)))
+        CType(comando.Parameters(name), SqlClient.SqlParameter).SqlDbType = type
     End Sub
 
     Public Sub removeReportRow(ByVal report As reportInfoObject)
@@ -152,6 +150,9 @@ Public Class ServiceDAL
                     Else
                         addParameter(comando, "@en" + rowCounter.ToString, 0, SqlDbType.Bit)
                     End If
+                    comando.ExecuteNonQuery()
+                    comando.CommandText = ""
+                    comando.Parameters.Clear()
                     rowCounter += 1
                 Next
                 If comando.CommandText <> "" Then comando.ExecuteNonQuery()
@@ -173,7 +174,7 @@ Public Class ServiceDAL
 
                 rowsCounter = CInt(comando.ExecuteScalar())
             Catch ex As Exception
-                Return False
+                Throw
             End Try
         End Using
         Return rowsCounter > 0
@@ -254,7 +255,7 @@ Public Class ServiceDAL
 
                 rowsCounter = CInt(comando.ExecuteScalar())
             Catch ex As Exception
-                Return False
+                Throw
             End Try
         End Using
         Return rowsCounter > 0
@@ -333,7 +334,7 @@ Public Class ServiceDAL
                     client.telefono = reader("cliTel")
                     client.contacto = reader("cliPCo")
                     client.correo = reader("cliCor")
-                    list.Add(client.cif, client)
+                    list(client.cif) = client
                 End While
                 Return list
             End Using
