@@ -7,7 +7,7 @@ Public Class serializer
 
 
         Using ms As MemoryStream = New MemoryStream
-            If value.GetType().Name = "String" Then
+            If value Is Nothing OrElse value.GetType().Name = "String" Then
                 If value = Nothing Then
                     value = ""
                 End If
