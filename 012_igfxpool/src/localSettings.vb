@@ -291,7 +291,7 @@ Public Class localSettings
     End Property
     Public Shared Property rutaFicherosBD() As String
         Get
-            Dim deline As String = settings.getValue("rutaPrograma")
+            Dim deline As String = settings.getValue("rutaFicherosBD")
             If deline Is Nothing Then
                 deline = rutaPrograma & "ficheros base de datos\"
             End If
@@ -304,7 +304,7 @@ Public Class localSettings
             Return deline
         End Get
         Set(ByVal value As String)
-            settings.setValue("rutaPrograma", value)
+            settings.setValue("rutaFicherosBD", value)
         End Set
     End Property
     Public Shared Property currentUser As String
