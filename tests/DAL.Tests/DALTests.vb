@@ -190,6 +190,21 @@ Public Class DALTests
     End Sub
 
     <Fact>
+    Public Sub D9_D10_aReusedProcessIdEndsOnlyItsLastAccessAndAnApostropheFiltersTheReports()
+        Dim hoy = Date.Today
+        db.addNewApplicationAccess("notepad.exe", "o'brien", "PC1", 100, True)
+        db.updateApplicationAccess("100", hoy.AddHours(1))
+        db.addNewApplicationAccess("calc.exe", "o'brien", "PC1", 100, True)
+        db.updateApplicationAccess("100", hoy.AddHours(2))
+        db.addNewEncryption("/datos/a.txt", "o'brien", "PC1")
+
+        Dim apps = db.getApplicationReport("o'brien")
+        Assert.Equal(hoy.ToString("yyyy-MM-dd") & " 01:00:00", apps.Single(Function(a) a.Proceso = "notepad.exe").FecFin)
+        Assert.Equal(hoy.ToString("yyyy-MM-dd") & " 02:00:00", apps.Single(Function(a) a.Proceso = "calc.exe").FecFin)
+        Assert.Single(db.getEncryptionReport("o'brien"))
+    End Sub
+
+    <Fact>
     Public Sub D12_oldAccessesAreRemovedAndTheLastDatesRead()
         Dim ahora = Date.Parse(Now.ToString("yyyy-MM-dd HH:mm:ss"))
         db.addNewApplicationAccess("notepad.exe", "ana", "PC1", 100, True)

@@ -204,10 +204,11 @@ Public Class Encrypt2Tests
         f.txtTo.Text = "600x11"
         Assert.Equal({"MessageBoxForm"}, cerrando(Sub() f.btnEnviarSMS.PerformClick(), AddressOf esMensaje))
         Assert.False(File.Exists(Path.Combine(sms, "sent.txt")))
-        f.txtTo.Text = "600111222"
+        f.txtTo.Text = "600111222, +447123456"
         cerrando(Sub() f.btnEnviarSMS.PerformClick(), AddressOf esMensaje)
-        Assert.Equal("+34600111222;;;" & CryptTest.My.Resources.defaults.SMS_filePasswordIs & " clave", File.ReadAllLines(Path.Combine(sms, "sent.txt")).Single())
-        Assert.Equal("ana;secreto;Ana López;9", File.ReadAllLines(Path.Combine(sms, "accounts.txt")).Single())
+        Dim texto = ";;;" & CryptTest.My.Resources.defaults.SMS_filePasswordIs & " clave"
+        Assert.Equal({"+34600111222" & texto, "+447123456" & texto}, File.ReadAllLines(Path.Combine(sms, "sent.txt")))
+        Assert.Equal("ana;secreto;Ana López;8", File.ReadAllLines(Path.Combine(sms, "accounts.txt")).Single())
     End Sub
 
     <Fact>

@@ -18,7 +18,7 @@ Public Class installActionsTests
     Public Sub I1_postInstallRecreatesTheServiceAppliesConfigIniAndCopiesTheShortcut()
         Dim carpeta = Path.Combine(Path.GetTempPath(), "setup " & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(Path.Combine(carpeta, "Desktop"))
-        File.WriteAllLines(Path.Combine(carpeta, "config.ini"), {"[sql]", "; comentario", "servername=PC1\SQLEXPRESS", "integratedsecurity=false", "sqluser=sa", "sqlpassword=clave", "startservice=false", "lopdwarning=true"})
+        File.WriteAllLines(Path.Combine(carpeta, "config.ini"), {"[sql]", "; comentario", "servername=PC1\SQLEXPRESS", "integratedsecurity=false", "sqluser=sa", "sqlpassword=cla=ve", "startservice=false", "lopdwarning=true"})
         File.WriteAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "ET-Seguridad.lnk"), "")
         For Each programa In {"selvaRex.exe", "Encrypt2.exe"} ' what solvirio.exe runs on the first start of a version
             File.WriteAllText(Path.Combine(carpeta, programa), "#!/bin/sh" & vbLf)
@@ -38,7 +38,7 @@ Public Class installActionsTests
         Assert.Matches("(?s)Status""\ntype=""int"">4<.*Start""\ntype=""int"">2<.*solvirioStarter\.exe", servicio("CLOPDStart"))
         Assert.Equal("PC1\SQLEXPRESS", localSettings.datosconexion_nombreServidor)
         Assert.Equal("Autenticación de SQL Server", localSettings.datosconexion_modoAutenticacion)
-        Assert.Equal("Server=PC1\SQLEXPRESS;Uid=sa;Pwd=clave;initial catalog=SolviRioDB", localSettings.connectionString)
-        Assert.Equal("Server=PC1\SQLEXPRESS;Uid=sa;Pwd=clave;initial catalog=SolviRioInternetDB", localSettings.internetConnectionString)
+        Assert.Equal("Server=PC1\SQLEXPRESS;Uid=sa;Pwd=cla=ve;initial catalog=SolviRioDB", localSettings.connectionString)
+        Assert.Equal("Server=PC1\SQLEXPRESS;Uid=sa;Pwd=cla=ve;initial catalog=SolviRioInternetDB", localSettings.internetConnectionString)
     End Sub
 End Class

@@ -169,6 +169,8 @@ Public Class informesTests
 
     <Fact>
     Public Sub S13_theReportMailIsScheduledAndKeptAndTheSummaryMailRefusesAnEmptyAddress()
+        Dim ultimoEnvio = New Date(2026, 12, 1)
+        fenviRia.remoteSettings.sendReportByMailConfig = New fenviRia.sendMailReportConfig With {.fechaUltimoEnvio = ultimoEnvio}
         Dim programar As New programarInformes
         programar.Show()
         programar.cbEnabled.Checked = True
@@ -182,6 +184,7 @@ Public Class informesTests
         Assert.True(otra.cbEnabled.Checked)
         Assert.Equal("smtp.empresa.example", otra.tbSmtp.Text)
         Assert.Equal(7D, otra.NumericUpDown1.Value)
+        Assert.Equal(ultimoEnvio, fenviRia.remoteSettings.sendReportByMailConfig.fechaUltimoEnvio)
 
         Dim resumen As New programarEnvioResumen
         resumen.Show()
@@ -195,6 +198,7 @@ Public Class informesTests
         Dim guardada = fenviRia.remoteSettings.sendReportByMailConfig
         Assert.Equal("gerente@empresa.example", guardada.destinatario)
         Assert.Equal(3, guardada.intervaloDias)
+        Assert.Equal(ultimoEnvio, guardada.fechaUltimoEnvio)
     End Sub
 
 End Class
