@@ -48,11 +48,11 @@ Public Class alertViewForm
         Me.Text = title
 
         ' One line of text in the form's font, 13 px on Windows (Mono draws no text in a lower label).
-        Dim bollillos = TextRenderer.MeasureText("A", Me.Font).Height
+        Dim altoLinea = TextRenderer.MeasureText("A", Me.Font).Height
         Dim margen = 10
         Dim padding = 10
         Dim ancho = 17
-        Me.Size = New Size(Me.Size.Width, Me.Size.Height + bollillos + padding)
+        Me.Size = New Size(Me.Size.Width, Me.Size.Height + altoLinea + padding)
         Dim label As New Label
         label.Text = message
         label.AutoSize = False
@@ -61,18 +61,18 @@ Public Class alertViewForm
 
         ' About 50 characters per line: 120 characters give 3 lines, so a label 39 pixels high.
         Dim lineas As Integer = CInt(Math.Ceiling(message.Length / max))
-        label.Size = New Point(Me.Size.Width, bollillos * lineas)
+        label.Size = New Point(Me.Size.Width, altoLinea * lineas)
         label.Location = New Point(margen, padding)
         Me.panel.Controls.Add(label)
         Dim i = 1
         For Each s In textFields
             ' Each field takes 13 + 10 + 17 + 20 = 60 pixels: field i's caption sits at i * 60,
             ' its box 17 lower, and the form grows by 60.
-            Dim start As Integer = bollillos + padding + ancho + 20
+            Dim start As Integer = altoLinea + padding + ancho + 20
             Dim tagLabel As New Label
             tagLabel.Text = s
             tagLabel.AutoSize = False
-            tagLabel.Size = New Point(Me.Size.Width, bollillos)
+            tagLabel.Size = New Point(Me.Size.Width, altoLinea)
             tagLabel.Location = New Point(margen, (i * start))
             Me.panel.Controls.Add(tagLabel)
 
