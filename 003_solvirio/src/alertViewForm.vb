@@ -51,7 +51,7 @@ Public Class alertViewForm
         Dim altoLinea = TextRenderer.MeasureText("A", Me.Font).Height
         Dim margen = 10
         Dim padding = 10
-        Dim ancho = 17
+        Dim separacionCaja = 17
         Me.Size = New Size(Me.Size.Width, Me.Size.Height + altoLinea + padding)
         Dim label As New Label
         label.Text = message
@@ -68,7 +68,7 @@ Public Class alertViewForm
         For Each s In textFields
             ' Each field takes 13 + 10 + 17 + 20 = 60 pixels: field i's caption sits at i * 60,
             ' its box 17 lower, and the form grows by 60.
-            Dim start As Integer = altoLinea + padding + ancho + 20
+            Dim start As Integer = altoLinea + padding + separacionCaja + 20
             Dim tagLabel As New Label
             tagLabel.Text = s
             tagLabel.AutoSize = False
@@ -78,7 +78,7 @@ Public Class alertViewForm
 
             Dim textField As New TextBox
             textField.Size = New Size(Me.Size.Width - (margen * 4), textField.Size.Height)
-            textField.Location = New Point(margen, (i * start) + ancho)
+            textField.Location = New Point(margen, (i * start) + separacionCaja)
             ' A field whose lower-cased caption contains the resource text gets masked input.
             If ((s.ToString.ToLower().Contains(My.Resources.defaults.password))) Then
                 textField.UseSystemPasswordChar = True
