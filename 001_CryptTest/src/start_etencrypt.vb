@@ -151,9 +151,9 @@ Module start_etencrypt
         End If
         localSettings.allowWriteToAllUsersInlocalSettingsFolder()
 
-        ' icono_programa holds the encrypted-document icon used for .cryx files. icono_cifra holds
+        ' icono_documento holds the encrypted-document icon used for .cryx files. icono_cifra holds
         ' the program icon shown on the menu verbs.
-        Dim icono_programa As String = localSettings.rutaPrograma & "icon_documento_cifrado.ico"
+        Dim icono_documento As String = localSettings.rutaPrograma & "icon_documento_cifrado.ico"
         Dim icono_cifra As String = localSettings.rutaPrograma & "icon_programa.ico"
         Dim icono_carpeta As String = localSettings.rutaPrograma & "icon_carpeta_cifrada.ico"
 
@@ -186,7 +186,7 @@ Module start_etencrypt
         End If
 
         ' FileMode.Create truncates any icon left by an earlier version.
-        Using iconStream As New FileStream(icono_programa, FileMode.Create)
+        Using iconStream As New FileStream(icono_documento, FileMode.Create)
             My.Resources.Resources.documento_cifrado.Save(iconStream)
         End Using
         Using iconStream As New FileStream(icono_cifra, FileMode.Create)
@@ -197,7 +197,7 @@ Module start_etencrypt
         End Using
 
         write(".cryx", "", "etencryptfile")
-        write("etencryptfile\DefaultIcon", "", Chr(34) & icono_programa & Chr(34))
+        write("etencryptfile\DefaultIcon", "", Chr(34) & icono_documento & Chr(34))
         write("etencryptfile\shell\open\command", "", Chr(34) & programa & Chr(34) & " /r " & Chr(34) & "%1" & Chr(34))
         ' Verb key names are localized, so removal must run under the same UI culture or it will
         ' not find these keys.
