@@ -151,10 +151,8 @@ Module start_etencrypt
         End If
         localSettings.allowWriteToAllUsersInlocalSettingsFolder()
 
-        ' icono_documento holds the encrypted-document icon used for .cryx files. icono_cifra holds
-        ' the program icon shown on the menu verbs.
         Dim icono_documento As String = localSettings.rutaPrograma & "icon_documento_cifrado.ico"
-        Dim icono_cifra As String = localSettings.rutaPrograma & "icon_programa.ico"
+        Dim icono_programa As String = localSettings.rutaPrograma & "icon_programa.ico"
         Dim icono_carpeta As String = localSettings.rutaPrograma & "icon_carpeta_cifrada.ico"
 
         Dim programa As String = localSettings.rutaPrograma & My.Application.Info.AssemblyName & ".exe"
@@ -189,7 +187,7 @@ Module start_etencrypt
         Using iconStream As New FileStream(icono_documento, FileMode.Create)
             My.Resources.Resources.documento_cifrado.Save(iconStream)
         End Using
-        Using iconStream As New FileStream(icono_cifra, FileMode.Create)
+        Using iconStream As New FileStream(icono_programa, FileMode.Create)
             My.Resources.Resources.et_encrypt_icon.Save(iconStream)
         End Using
         Using iconStream As New FileStream(icono_carpeta, FileMode.Create)
@@ -202,32 +200,32 @@ Module start_etencrypt
         ' Verb key names are localized, so removal must run under the same UI culture or it will
         ' not find these keys.
         write("etencryptfile\shell\" & My.Resources.defaults.decrypt & "\command", "", Chr(34) & programa & Chr(34) & " /d " & Chr(34) & "%1" & Chr(34))
-        write("etencryptfile\shell\" & My.Resources.defaults.decrypt, "icon", icono_cifra)
+        write("etencryptfile\shell\" & My.Resources.defaults.decrypt, "icon", icono_programa)
 
         ' Reads the ProgID that .html maps to, and adds the decrypt verb to that ProgID rather
         ' than to .html itself.
         Dim directorio As String = read(".html", "")
         write(directorio & "\shell\" & My.Resources.defaults.decrypt & "\command", "", Chr(34) & programa & Chr(34) & " /d " & Chr(34) & "%1" & Chr(34))
-        write(directorio & "\shell\" & My.Resources.defaults.decrypt, "icon", icono_cifra)
+        write(directorio & "\shell\" & My.Resources.defaults.decrypt, "icon", icono_programa)
 
         write("Directory\shell\" & My.Resources.defaults.decrypt_folder & "\command", "", Chr(34) & programa & Chr(34) & " /d " & Chr(34) & "%1" & Chr(34))
-        write("Directory\shell\" & My.Resources.defaults.decrypt_folder, "icon", icono_cifra)
+        write("Directory\shell\" & My.Resources.defaults.decrypt_folder, "icon", icono_programa)
 
         ' The folder encrypt, file encrypt, encrypt-and-send entries and the service are set up
         ' only outside corporate mode. The file encrypt entry is also skipped in DEBUG builds.
         If localSettings.programMode <> localSettings.etencryptSoftwareMode.corporate Then
             write("Directory\shell\" & My.Resources.defaults.encrypt_folder & "\command", "", Chr(34) & programa & Chr(34) & " /e " & Chr(34) & "%1" & Chr(34))
-            write("Directory\shell\" & My.Resources.defaults.encrypt_folder, "icon", icono_cifra)
+            write("Directory\shell\" & My.Resources.defaults.encrypt_folder, "icon", icono_programa)
 
 #If Not DEBUG Then
         write("*\shell\" & My.Resources.defaults.encrypt & "\command", "", Chr(34) & programa & Chr(34) & " /e " & Chr(34) & "%1" & Chr(34))
-        write("*\shell\" & My.Resources.defaults.encrypt, "icon", icono_cifra)
+        write("*\shell\" & My.Resources.defaults.encrypt, "icon", icono_programa)
         ' Keeps Encrypt off files that are already .cryx or .html.
         write("*\shell\" & My.Resources.defaults.encrypt, "appliesTo", "NOT System.FileExtension:=.cryx AND NOT System.FileExtension:=.html")
 #End If
 
             write("*\shell\" & My.Resources.defaults.encrypt_and_send & "\command", "", Chr(34) & programa & Chr(34) & " /m " & Chr(34) & "%1" & Chr(34))
-            write("*\shell\" & My.Resources.defaults.encrypt_and_send, "icon", icono_cifra)
+            write("*\shell\" & My.Resources.defaults.encrypt_and_send, "icon", icono_programa)
             write("*\shell\" & My.Resources.defaults.encrypt_and_send, "appliesTo", "NOT System.FileExtension:=.cryx AND NOT System.FileExtension:=.html")
 
             Dim programPath As String = localSettings.rutaPrograma
@@ -249,7 +247,7 @@ Module start_etencrypt
         End If
 
         write("Drive\shell\" & My.Resources.defaults.install_USB & "\command", "", Chr(34) & programa & Chr(34) & " /usb " & Chr(34) & "%1" & Chr(34))
-        write("Drive\shell\" & My.Resources.defaults.install_USB, "icon", icono_cifra)
+        write("Drive\shell\" & My.Resources.defaults.install_USB, "icon", icono_programa)
 
         ' Written last so that only a completed setup counts as installed.
         localSettings.lastProgramVersion = My.Application.Info.Version
