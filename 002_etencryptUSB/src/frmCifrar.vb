@@ -76,7 +76,7 @@ Public Class frmCifrar
         Application.DoEvents()
     End Sub
 
-    Private Sub frmChua_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmCifrar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         comprobaciones()
     End Sub
     Private Sub comprobaciones()
