@@ -180,7 +180,7 @@ Public Class frmCifrar
     ''' Every close is intercepted and sent through the confirmation, unless closeDefinitely was set
     ''' first.
     ''' </summary>
-    Private Sub chua_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmCifrar_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not Me.closeDefinitely Then
             e.Cancel = True
             AskCancelEncryption()
