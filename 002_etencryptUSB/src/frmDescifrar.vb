@@ -96,7 +96,7 @@ Public Class frmDescifrar
     End Sub
 
 
-    Private Sub frmChua_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmDescifrar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
         comprobaciones()
     End Sub
