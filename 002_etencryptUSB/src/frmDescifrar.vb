@@ -223,7 +223,7 @@ Public Class frmDescifrar
     End Sub
     Public Property closeDefinitely As Boolean = False
 
-    Private Sub chua_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmDescifrar_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
         If Not closeDefinitely Then
             ' Every close attempt, including the window button and Esc through CancelButton,
             ' becomes a confirmation.
