@@ -140,9 +140,9 @@ Module start_installactions
             End If
 
             If (createDesktopShortcut Or createEncryptDesktopShortcut) Then
-                Dim instalilyRoot = My.Application.Info.DirectoryPath + "\"
-                Dim solviRioSourceShortcut = instalilyRoot + "ET-Seguridad.lnk"
-                Dim etEncryptSourceShortcut = instalilyRoot + "ET-Encrypt.lnk"
+                Dim installRoot = My.Application.Info.DirectoryPath + "\"
+                Dim solviRioSourceShortcut = installRoot + "ET-Seguridad.lnk"
+                Dim etEncryptSourceShortcut = installRoot + "ET-Encrypt.lnk"
 
                 ' Both copies depend on ET-Seguridad.lnk existing in the install folder.
                 If System.IO.File.Exists(solviRioSourceShortcut) Then
