@@ -264,8 +264,8 @@ Public Class login
         solvirioSettings.localSettings.datosconexion_modoAutenticacion = cbAutenticacion.Text
         solvirioSettings.localSettings.datosconexion_usuarioSql = txtUsuario.Text
         solvirioSettings.localSettings.datosconexion_contraseñaSql = txtPassword.Text
-        Dim instanceF As New main
-        instanceF.Show()
+        Dim mainForm As New main
+        mainForm.Show()
         Me.Close()
 
 
