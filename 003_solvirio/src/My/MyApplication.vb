@@ -178,8 +178,8 @@ Partial Friend Class MyApplication
             lprefereneces.mostrarAvisoLOPD = (argument2.ToLower = "true")
             preferencias.updateLocalPreferencesOnly(lprefereneces) 'ACTUALIZAR REGISTRO (PERO NO LA BASE DE DATOS PORQUE NO SE SABE AÚN SI HAY CONEXION, Y SE CORRE EL RIESGO DE QUE SOBREESCRIBA LO QUE HAY ACTUALMENTE)
 
-            Dim maini As New main
-            maini.initializeActions()
+            Dim mainForm As New main
+            mainForm.initializeActions()
 
             ' Silent mode always ends here, so no login form is shown.
             e.Cancel = True
