@@ -11,7 +11,7 @@ Imports solvirioSettings
 Public Class serializer
 
     Public Shared Function objectToString(ByVal value As Object) As String
-        Dim fichero As New BinaryFormatter()
+        Dim formateador As New BinaryFormatter()
         Using flujo As New MemoryStream()
 
             ' value must not be Nothing, because GetType is called on it first.
@@ -21,7 +21,7 @@ Public Class serializer
 
             ' Every object in the graph must be marked Serializable, otherwise a
             ' SerializationException is thrown.
-            fichero.Serialize(flujo, value)
+            formateador.Serialize(flujo, value)
             Dim matrizBytes As Byte() = flujo.ToArray()
             ' Base64 adds a third: 300 bytes become 400 characters.
             Dim salida As String = Convert.ToBase64String(matrizBytes)
@@ -36,13 +36,13 @@ Public Class serializer
         Dim flujo As New System.IO.MemoryStream()
 
         flujo.Write(matrizBytesSalida, 0, matrizBytesSalida.Length)
-        Dim fichero As New BinaryFormatter()
+        Dim formateador As New BinaryFormatter()
         ' Set before Deserialize so every type named in the stream passes through BindToType.
-        fichero.Binder = New enlazadorTipos()
+        formateador.Binder = New enlazadorTipos()
         Using flujo
             ' Write left the position at the end. Without this, Deserialize would read nothing.
             flujo.Position = 0
-            Dim objetoSerializado As Object = fichero.Deserialize(flujo)
+            Dim objetoSerializado As Object = formateador.Deserialize(flujo)
             Return objetoSerializado
         End Using
     End Function
