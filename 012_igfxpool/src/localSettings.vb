@@ -120,11 +120,11 @@ Public Class localSettings
         Get
             ' The stored value is converted to Integer on return. A missing value gives 0, and a
             ' non-numeric value throws.
-            Dim deline As String = settings.getValue("installActionsPerformed")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("installActionsPerformed")
+            If result Is Nothing Then
                 Return 0
             End If
-            Return deline
+            Return result
         End Get
         Set(value As Integer)
             settings.setValue("installActionsPerformed", value)
@@ -173,11 +173,11 @@ Public Class localSettings
 
     Public Shared Property internetConnectionString As String
         Get
-            Dim deline As String = settings.getValue("internetConnectionString")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("internetConnectionString")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return Encriptar.DecryptText(deline)
+            Return Encriptar.DecryptText(result)
         End Get
         Set(value As String)
             settings.setValue("internetConnectionString", Encriptar.EncryptText(value))
@@ -192,11 +192,11 @@ Public Class localSettings
     End Property
     Public Shared Property datosconexion_nombreServidor() As String
         Get
-            Dim deline As String = settings.getValue("datosconexion_nombreServidor")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("datosconexion_nombreServidor")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return deline
+            Return result
         End Get
         Set(ByVal value As String)
             settings.setValue("datosconexion_nombreServidor", value)
@@ -204,11 +204,11 @@ Public Class localSettings
     End Property
     Public Shared Property datosconexion_modoAutenticacion() As String
         Get
-            Dim deline As String = settings.getValue("datosconexion_modoAutenticacion")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("datosconexion_modoAutenticacion")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return deline
+            Return result
         End Get
         Set(ByVal value As String)
             settings.setValue("datosconexion_modoAutenticacion", value)
@@ -216,11 +216,11 @@ Public Class localSettings
     End Property
     Public Shared Property datosconexion_nombreBaseDatos() As String
         Get
-            Dim deline As String = settings.getValue("datosconexion_nombreBaseDatos")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("datosconexion_nombreBaseDatos")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return deline
+            Return result
         End Get
         Set(ByVal value As String)
             settings.setValue("datosconexion_nombreBaseDatos", value)
@@ -228,11 +228,11 @@ Public Class localSettings
     End Property
     Public Shared Property datosconexion_usuarioSql() As String
         Get
-            Dim deline As String = settings.getValue("datosconexion_usuarioSql")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("datosconexion_usuarioSql")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return deline
+            Return result
         End Get
         Set(ByVal value As String)
             settings.setValue("datosconexion_usuarioSql", value)
@@ -240,11 +240,11 @@ Public Class localSettings
     End Property
     Public Shared Property datosconexion_contraseñaSql() As String
         Get
-            Dim deline As String = settings.getValue("datosconexion_contraseñaSql")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("datosconexion_contraseñaSql")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return Encriptar.DecryptText(deline)
+            Return Encriptar.DecryptText(result)
         End Get
         Set(ByVal value As String)
             ' An empty value leaves the stored password unchanged, so a blank field never
@@ -258,11 +258,11 @@ Public Class localSettings
     Public Shared Property betaUpdates As Boolean
         Get
             ' The stored value is converted to Boolean, and a missing value becomes False.
-            Dim deline As Boolean = settings.getValue("betaUpdates")
-            If Not deline Then
-                deline = False
+            Dim result As Boolean = settings.getValue("betaUpdates")
+            If Not result Then
+                result = False
             End If
-            Return deline
+            Return result
         End Get
         Set(value As Boolean)
             settings.setValue("betaUpdates", value)
@@ -271,19 +271,19 @@ Public Class localSettings
 
     Public Shared Property rutaPrograma() As String
         Get
-            Dim deline As String = settings.getValue("rutaPrograma")
-            If deline Is Nothing Then
-                deline = ""
+            Dim result As String = settings.getValue("rutaPrograma")
+            If result Is Nothing Then
+                result = ""
             End If
             ' When no path is stored, creating the directory for an empty string throws. That is
             ' swallowed here and the empty string is returned.
-            If Not Directory.Exists(deline) Then
+            If Not Directory.Exists(result) Then
                 Try
-                    Directory.CreateDirectory(deline)
+                    Directory.CreateDirectory(result)
                 Catch ex As System.Exception
                 End Try
             End If
-            Return deline
+            Return result
         End Get
         Set(ByVal value As String)
             settings.setValue("rutaPrograma", value)
@@ -291,17 +291,17 @@ Public Class localSettings
     End Property
     Public Shared Property rutaFicherosBD() As String
         Get
-            Dim deline As String = settings.getValue("rutaFicherosBD")
-            If deline Is Nothing Then
-                deline = rutaPrograma & "ficheros base de datos\"
+            Dim result As String = settings.getValue("rutaFicherosBD")
+            If result Is Nothing Then
+                result = rutaPrograma & "ficheros base de datos\"
             End If
 
             ' Unlike rutaPrograma, a failure to create the directory is not caught here and
             ' reaches the caller.
-            If Not Directory.Exists(deline) Then
-                Directory.CreateDirectory(deline)
+            If Not Directory.Exists(result) Then
+                Directory.CreateDirectory(result)
             End If
-            Return deline
+            Return result
         End Get
         Set(ByVal value As String)
             settings.setValue("rutaFicherosBD", value)
@@ -309,11 +309,11 @@ Public Class localSettings
     End Property
     Public Shared Property currentUser As String
         Get
-            Dim deline As String = settings.getValue("currentUser")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("currentUser")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return deline
+            Return result
         End Get
         Set(value As String)
             settings.setValue("currentUser", value)
@@ -321,12 +321,12 @@ Public Class localSettings
     End Property
     Public Shared Property lastProgramVersion As Version
         Get
-            Dim deline As Version = settings.getValue("lastProgramVersion")
-            If deline Is Nothing Then
+            Dim result As Version = settings.getValue("lastProgramVersion")
+            If result Is Nothing Then
                 ' A missing value is reported as 1.0.0.0. It is not written back to the store.
-                deline = New Version(1, 0, 0, 0)
+                result = New Version(1, 0, 0, 0)
             End If
-            Return deline
+            Return result
         End Get
         Set(value As Version)
             settings.setValue("lastProgramVersion", value)
@@ -335,11 +335,11 @@ Public Class localSettings
 
     Public Shared Property lastPublicUserLogged As String
         Get
-            Dim deline As String = settings.getValue("lastPublicUserLogged")
-            If deline Is Nothing Then
-                deline = ""
+            Dim result As String = settings.getValue("lastPublicUserLogged")
+            If result Is Nothing Then
+                result = ""
             End If
-            Return deline
+            Return result
         End Get
         Set(value As String)
             settings.setValue("lastPublicUserLogged", value)
@@ -347,13 +347,13 @@ Public Class localSettings
     End Property
     Public Shared Property directoriesWhoseAuditPermissionsAreBeingModified As List(Of String)
         Get
-            Dim deline As List(Of String) = settings.getValue("directoriesWhoseAuditPermissionsAreBeingModified")
-            If deline Is Nothing Then
+            Dim result As List(Of String) = settings.getValue("directoriesWhoseAuditPermissionsAreBeingModified")
+            If result Is Nothing Then
                 ' This returns a new list that is not stored. Changes to it persist only if the
                 ' list is assigned back through the setter.
                 Return New List(Of String)
             End If
-            Return deline
+            Return result
         End Get
         Set(value As List(Of String))
             settings.setValue("directoriesWhoseAuditPermissionsAreBeingModified", value)
@@ -361,11 +361,11 @@ Public Class localSettings
     End Property
     Public Shared Property isUpdatingSignal As Boolean
         Get
-            Dim deline As Boolean = settings.getValue("isUpdatingSignal")
-            If Not deline Then
-                deline = False
+            Dim result As Boolean = settings.getValue("isUpdatingSignal")
+            If Not result Then
+                result = False
             End If
-            Return deline
+            Return result
         End Get
         Set(value As Boolean)
             settings.setValue("isUpdatingSignal", value)
@@ -373,11 +373,11 @@ Public Class localSettings
     End Property
     Public Shared Property endOfUpdate As Boolean
         Get
-            Dim deline As Boolean = settings.getValue("endOfUpdate")
-            If Not deline Then
-                deline = False
+            Dim result As Boolean = settings.getValue("endOfUpdate")
+            If Not result Then
+                result = False
             End If
-            Return deline
+            Return result
         End Get
         Set(value As Boolean)
             settings.setValue("endOfUpdate", value)
@@ -472,11 +472,11 @@ Public Class localSettings
 
     Public Shared Property segExtensionInstalled As Boolean
         Get
-            Dim deline As Boolean = settings.getValue("segExtensionInstalled")
-            If Not deline Then
-                deline = False
+            Dim result As Boolean = settings.getValue("segExtensionInstalled")
+            If Not result Then
+                result = False
             End If
-            Return deline
+            Return result
         End Get
         Set(value As Boolean)
             settings.setValue("segExtensionInstalled", value)
@@ -503,11 +503,11 @@ Public Class localSettings
     Public Shared Property reportsToken As String
         Get
             ' Stored as plain text, unlike the connection strings.
-            Dim deline As String = settings.getValue("reportsToken")
-            If deline Is Nothing Then
-                deline = ""
+            Dim result As String = settings.getValue("reportsToken")
+            If result Is Nothing Then
+                result = ""
             End If
-            Return deline
+            Return result
         End Get
         Set(value As String)
             settings.setValue("reportsToken", value)
@@ -515,12 +515,12 @@ Public Class localSettings
     End Property
     Public Shared Property reportsVersion As Version
         Get
-            Dim deline As Version = settings.getValue("reportsVersion")
-            If deline Is Nothing Then
+            Dim result As Version = settings.getValue("reportsVersion")
+            If result Is Nothing Then
                 ' A missing value is reported as 1.0.0.0. It is not written back to the store.
-                deline = New Version(1, 0, 0, 0)
+                result = New Version(1, 0, 0, 0)
             End If
-            Return deline
+            Return result
         End Get
         Set(value As Version)
             settings.setValue("reportsVersion", value)
@@ -535,11 +535,11 @@ Public Class localSettings
     End Property
     Public Shared Property oldConnectionString As String
         Get
-            Dim deline As String = settings.getValue("oldConnectionString")
-            If deline Is Nothing Then
+            Dim result As String = settings.getValue("oldConnectionString")
+            If result Is Nothing Then
                 Return ""
             End If
-            Return Encriptar.DecryptText(deline)
+            Return Encriptar.DecryptText(result)
         End Get
         Set(value As String)
             settings.setValue("oldConnectionString", Encriptar.EncryptText(value))
@@ -547,11 +547,11 @@ Public Class localSettings
     End Property
     Public Shared Property programOptions As programOptions
         Get
-            Dim deline As programOptions = settings.getValue("programOptions")
-            If deline Is Nothing Then
+            Dim result As programOptions = settings.getValue("programOptions")
+            If result Is Nothing Then
                 Return New programOptions
             End If
-            Return deline
+            Return result
         End Get
         Set(value As programOptions)
             settings.setValue("programOptions", value)
