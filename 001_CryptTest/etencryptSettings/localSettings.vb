@@ -33,10 +33,10 @@ Public Class localSettings
 
     Public Shared Property rutaPrograma As String
         Get
-            Dim deline As String = settings.getValue("rutaPrograma")
-            If deline Is Nothing Then deline = AppDomain.CurrentDomain.BaseDirectory
-            If Not deline.EndsWith(Path.DirectorySeparatorChar) Then deline &= Path.DirectorySeparatorChar
-            Return deline
+            Dim result As String = settings.getValue("rutaPrograma")
+            If result Is Nothing Then result = AppDomain.CurrentDomain.BaseDirectory
+            If Not result.EndsWith(Path.DirectorySeparatorChar) Then result &= Path.DirectorySeparatorChar
+            Return result
         End Get
         Set(value As String)
             settings.setValue("rutaPrograma", value)
@@ -45,9 +45,9 @@ Public Class localSettings
 
     Public Shared Property lastProgramVersion As Version
         Get
-            Dim deline As Version = settings.getValue("lastProgramVersion")
-            If deline Is Nothing Then deline = New Version(1, 0, 0, 0)
-            Return deline
+            Dim result As Version = settings.getValue("lastProgramVersion")
+            If result Is Nothing Then result = New Version(1, 0, 0, 0)
+            Return result
         End Get
         Set(value As Version)
             settings.setValue("lastProgramVersion", value)
@@ -56,8 +56,8 @@ Public Class localSettings
 
     Public Shared Property cifradoAntiguo As Boolean
         Get
-            Dim deline = settings.getValue("cifradoAntiguo")
-            Return deline IsNot Nothing AndAlso CBool(deline)
+            Dim result = settings.getValue("cifradoAntiguo")
+            Return result IsNot Nothing AndAlso CBool(result)
         End Get
         Set(value As Boolean)
             settings.setValue("cifradoAntiguo", value)
@@ -67,9 +67,9 @@ Public Class localSettings
     ''' <summary>A new list when none is stored; changes persist only when assigned back.</summary>
     Public Shared Property almacenesSeguros As List(Of almacenSeguro)
         Get
-            Dim deline As List(Of almacenSeguro) = settings.getValue("almacenesSeguros")
-            If deline Is Nothing Then Return New List(Of almacenSeguro)
-            Return deline
+            Dim result As List(Of almacenSeguro) = settings.getValue("almacenesSeguros")
+            If result Is Nothing Then Return New List(Of almacenSeguro)
+            Return result
         End Get
         Set(value As List(Of almacenSeguro))
             settings.setValue("almacenesSeguros", value)
@@ -79,8 +79,8 @@ Public Class localSettings
     ''' <summary>Tells the ETEncryptService to reload the secure stores.</summary>
     Public Shared Property necesitaReinicioServicio As Boolean
         Get
-            Dim deline = settings.getValue("necesitaReinicioServicio")
-            Return deline IsNot Nothing AndAlso CBool(deline)
+            Dim result = settings.getValue("necesitaReinicioServicio")
+            Return result IsNot Nothing AndAlso CBool(result)
         End Get
         Set(value As Boolean)
             settings.setValue("necesitaReinicioServicio", value)
