@@ -12,8 +12,8 @@ Public Class userSettings
 
     Public Shared Property prepareOnline As Boolean
         Get
-            Dim deline = settings.getValue("prepareOnline")
-            Return deline IsNot Nothing AndAlso CBool(deline)
+            Dim result = settings.getValue("prepareOnline")
+            Return result IsNot Nothing AndAlso CBool(result)
         End Get
         Set(value As Boolean)
             settings.setValue("prepareOnline", value)
@@ -22,8 +22,8 @@ Public Class userSettings
 
     Public Shared Property deleteOriginal As Boolean
         Get
-            Dim deline = settings.getValue("deleteOriginal")
-            Return deline IsNot Nothing AndAlso CBool(deline)
+            Dim result = settings.getValue("deleteOriginal")
+            Return result IsNot Nothing AndAlso CBool(result)
         End Get
         Set(value As Boolean)
             settings.setValue("deleteOriginal", value)
@@ -32,9 +32,9 @@ Public Class userSettings
 
     Public Shared Property outlookContacts As List(Of agendaOutlookContact)
         Get
-            Dim deline As List(Of agendaOutlookContact) = settings.getValue("outlookContacts")
-            If deline Is Nothing Then Return New List(Of agendaOutlookContact)
-            Return deline
+            Dim result As List(Of agendaOutlookContact) = settings.getValue("outlookContacts")
+            If result Is Nothing Then Return New List(Of agendaOutlookContact)
+            Return result
         End Get
         Set(value As List(Of agendaOutlookContact))
             settings.setValue("outlookContacts", value)
@@ -43,9 +43,9 @@ Public Class userSettings
 
     Public Shared Property lleidaNetSMSLogin As lleidanetSMSLoginInfo
         Get
-            Dim deline As lleidanetSMSLoginInfo = settings.getValue("lleidaNetSMSLogin")
-            If deline Is Nothing Then Return New lleidanetSMSLoginInfo("", "")
-            Return deline
+            Dim result As lleidanetSMSLoginInfo = settings.getValue("lleidaNetSMSLogin")
+            If result Is Nothing Then Return New lleidanetSMSLoginInfo("", "")
+            Return result
         End Get
         Set(value As lleidanetSMSLoginInfo)
             settings.setValue("lleidaNetSMSLogin", value)
