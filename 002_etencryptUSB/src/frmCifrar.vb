@@ -76,7 +76,7 @@ Public Class frmCifrar
         Application.DoEvents()
     End Sub
 
-    Private Sub frmChua_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub frmCifrar_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         comprobaciones()
     End Sub
     Private Sub comprobaciones()
@@ -180,7 +180,7 @@ Public Class frmCifrar
     ''' Every close is intercepted and sent through the confirmation, unless closeDefinitely was set
     ''' first.
     ''' </summary>
-    Private Sub chua_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub frmCifrar_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Not Me.closeDefinitely Then
             e.Cancel = True
             AskCancelEncryption()
