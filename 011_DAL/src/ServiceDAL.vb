@@ -6,25 +6,17 @@ Public Enum requesterEnum
     End Enum
 Public Class ServiceDAL
 
-    Private Shared _command As DbCommand
-    Private Shared _internetDBcommand As Object
-
     Public Shared Function defaultConnection() As ServiceDAL
         Return New ServiceDAL
     End Function
     Public Shared Function getSqlCommandObject(ByVal connection As DbConnection) As DbCommand
-        Dim _command As DbCommand = New SqlClient.SqlCommand("", connection)
+        Dim command As DbCommand = New SqlClient.SqlCommand("", connection)
 
-        _command.Connection = connection
-
-        If _command.Connection.State = ConnectionState.Closed Then
-            _command.Connection.Open()
+        If command.Connection.State = ConnectionState.Closed Then
+            command.Connection.Open()
         End If
 
-        _command.CommandText = ""
-        _command.Parameters.Clear()
-
-        Return _command
+        Return command
 
     End Function
     Public Shared Function getNewSqlCommandObject(ByVal connection As DbConnection) As DbCommand
