@@ -147,7 +147,6 @@ Public Class ServiceDAL
                     comando.Parameters.Clear()
                     rowCounter += 1
                 Next
-                If comando.CommandText <> "" Then comando.ExecuteNonQuery()
             Catch ex As Exception
                 log.anotacion(ex)
             End Try
