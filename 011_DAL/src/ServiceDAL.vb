@@ -159,14 +159,10 @@ Public Class ServiceDAL
 
             Dim comando As DbCommand = getNewSqlCommandObject(conn)
             comando.CommandText = "SELECT COUNT(CIFEmpresa) FROM Reports WHERE CIFEmpresa=@cif and equipo=@pc"
-            Try
-                addParameter(comando, "@cif", report.companyCIF, SqlDbType.VarChar)
-                addParameter(comando, "@pc", report.computerName, SqlDbType.VarChar)
+            addParameter(comando, "@cif", report.companyCIF, SqlDbType.VarChar)
+            addParameter(comando, "@pc", report.computerName, SqlDbType.VarChar)
 
-                rowsCounter = CInt(comando.ExecuteScalar())
-            Catch ex As Exception
-                Throw
-            End Try
+            rowsCounter = CInt(comando.ExecuteScalar())
         End Using
         Return rowsCounter > 0
     End Function
@@ -240,14 +236,10 @@ Public Class ServiceDAL
 
             Dim comando As DbCommand = getNewSqlCommandObject(conn)
             comando.CommandText = "SELECT COUNT(CIFEmpresa) FROM Requests WHERE CIFEmpresa=@cif and equipo = @pc"
-            Try
-                addParameter(comando, "@cif", CIF, SqlDbType.VarChar)
-                addParameter(comando, "@pc", equipo, SqlDbType.VarChar)
+            addParameter(comando, "@cif", CIF, SqlDbType.VarChar)
+            addParameter(comando, "@pc", equipo, SqlDbType.VarChar)
 
-                rowsCounter = CInt(comando.ExecuteScalar())
-            Catch ex As Exception
-                Throw
-            End Try
+            rowsCounter = CInt(comando.ExecuteScalar())
         End Using
         Return rowsCounter > 0
     End Function
