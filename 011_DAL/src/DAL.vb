@@ -98,7 +98,7 @@ Public MustInherit Class DAL
     ''' <returns>A new command.</returns>
     Public Shared Function getNewSqlCommandObject(ByVal connection As DbConnection) As DbCommand
 
-        Dim c As Object
+        Dim c As DbCommand
         If (solvirioSettings.localSettings.sqlMode = solvirioSettings.localSettings.sqlModeValue.sqlServer) Then
             c = New SqlCommand("", connection)
         Else

@@ -21,9 +21,7 @@ Public Class ServiceDAL
     End Function
     Public Shared Function getNewSqlCommandObject(ByVal connection As DbConnection) As DbCommand
 
-        Dim command As Object = New SqlClient.SqlCommand("", connection)
-
-        Return command
+        Return New SqlClient.SqlCommand("", connection)
 
     End Function
     Public Shared Function getSqlConnection() As DbConnection
