@@ -132,7 +132,7 @@ Partial Public Class main
             ' Eliminamos el contenido anterior del combobox
             cbEquipos.Items.Clear()
 
-            Dim todos As List(Of String) = New List(Of String)(resumenBrain.listaEquipos)
+            Dim todos As List(Of String) = resumenBrain.listaEquipos
             Dim pcs As List(Of String) = New List(Of String)(todos)
             ' Computers in listaEquiposIgnorados are dropped from the list before display.
             pcs.RemoveAll(Function(pc As String) Me.resumenBrain.listaEquiposIgnorados.Contains(pc))
