@@ -99,9 +99,6 @@ Public Class programarInformes
         ' most 1.5 s after a change, using the current value.
         TimerUpdateEstimation.Enabled = False
 
-        Dim today As Date = Date.Today
-        Dim yesterday As Date = today.Subtract(New TimeSpan(1, 0, 0, 0))
-        Dim ayesterday As Date = yesterday.Subtract(New TimeSpan(1, 0, 0, 0))
         ' One day's estimate times the interval, from 1 to 14 days; for example, 0.8 MB over 7
         ' days shows 5.6 MB.
         Dim valor As Double = brain.getEstamacionEnMB(True, True, True, True, 1) * NumericUpDown1.Value
