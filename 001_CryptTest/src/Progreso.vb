@@ -458,7 +458,6 @@ Public Class Progreso
         If numberOfProcessedFiles = filesToProcess.Count Then
             If action = cryptoAction.run Then
                 Me.Hide()
-                Dim firstFile As String = filesToProcess(0)
                 Dim decryptedFile As String = cea.filePath
                 Dim fi As New FileInfo(decryptedFile)
                 fi.Attributes = FileAttributes.Hidden
