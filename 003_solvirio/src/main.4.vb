@@ -476,8 +476,7 @@ Public Class ficherosBrain
     ''' </summary>
     Private Function getRealFolderPathFromFolderPathWithVariables(ByVal folderPathWithVariables As String)
         Dim realFolderPath = ""
-        Dim nofile As String = folderPathWithVariables
-        For Each fold In nofile.Split("%")
+        For Each fold In folderPathWithVariables.Split("%")
             If fold = "" Then
                 Continue For
             End If
