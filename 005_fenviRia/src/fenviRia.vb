@@ -29,10 +29,9 @@ Public Class serializer
         End Using
     End Function
     Public Shared Function stringToObject(ByVal value As String) As Object
-        Dim entrada As String = value
         ' Throws FormatException on text that is not Base64. Empty text gives an empty stream,
         ' which Deserialize rejects, so callers check for it first, as getValue does.
-        Dim matrizBytesSalida As Byte() = Convert.FromBase64String(entrada)
+        Dim matrizBytesSalida As Byte() = Convert.FromBase64String(value)
         Dim flujo As New System.IO.MemoryStream()
 
         flujo.Write(matrizBytesSalida, 0, matrizBytesSalida.Length)
