@@ -126,7 +126,7 @@ Public Class remoteApplicationSettingsHandler 'OK!
             End If
             Return serializer.stringToObject(valor)
         Catch ex As Exception
-            log.Anotacion(valueKey.ToString & ex.Message & vbCrLf & ex.StackTrace.ToString)
+            log.Anotacion(valueKey.ToString & ex.Message & vbCrLf & ex.StackTrace)
             Return Nothing
         End Try
 
@@ -140,7 +140,7 @@ Public Class remoteApplicationSettingsHandler 'OK!
             Dim valor As String = serializer.objectToString(value)
             connection.addUserConfigValue(valueKey, valor, equipo, usuario)
         Catch ex As Exception
-            log.Anotacion(valueKey.ToString & ex.Message & vbCrLf & ex.StackTrace.ToString)
+            log.Anotacion(valueKey.ToString & ex.Message & vbCrLf & ex.StackTrace)
         End Try
     End Sub
 
