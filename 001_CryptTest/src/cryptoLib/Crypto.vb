@@ -1104,7 +1104,7 @@ Namespace cryptoLib
 
                 Dim fileInfo1 As New System.IO.FileInfo(origen)
 
-                Dim byteFileRecibido As Byte() = CType(FileIO.FileSystem.ReadAllBytes(origen), Byte())
+                Dim byteFileRecibido As Byte() = FileIO.FileSystem.ReadAllBytes(origen)
                 Dim base64String As String = Convert.ToBase64String(byteFileRecibido)
 
 
