@@ -80,7 +80,7 @@ Public Class alertViewForm
             textField.Size = New Size(Me.Size.Width - (margen * 4), textField.Size.Height)
             textField.Location = New Point(margen, (i * start) + ancho)
             ' A field whose lower-cased caption contains the resource text gets masked input.
-            If ((s.ToString.ToLower().Contains(My.Resources.defaults.password))) Then
+            If ((s.ToLower().Contains(My.Resources.defaults.password))) Then
                 textField.UseSystemPasswordChar = True
             End If
 
