@@ -162,10 +162,8 @@ namespace obvavio
 				{
 					bool isRunning = false;
 					Process[] processList = solvirioSettings.procesos.getProcessesByProgramName("selvaRex").ToArray();
-					Process process = default(Process);
-					foreach (Process process_loopVariable in processList)
+					foreach (Process process in processList)
 					{
-						process = process_loopVariable;
 						if (this.getProcessOwner(process.Id.ToString()) == My.MyProject.User.Name)
 						{
 							isRunning = true;
