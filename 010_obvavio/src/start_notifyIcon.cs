@@ -111,8 +111,7 @@ namespace obvavio
 		    
 		    
 		    //agregamos un manejador para las excepciones no manejadas
-		    var currentDomain = default(AppDomain);
-		    currentDomain = AppDomain.CurrentDomain;
+		    var currentDomain = AppDomain.CurrentDomain;
 		    //Handle the UnhandledException event
 		    currentDomain.UnhandledException += new UnhandledExceptionEventHandler(unhandledExceptionHandler);
 		    
