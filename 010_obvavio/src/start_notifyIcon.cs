@@ -251,9 +251,8 @@ namespace obvavio
 		public static void unhandledExceptionHandler(object sender, UnhandledExceptionEventArgs args)
 		{
 			
-			// The exception is passed by late binding to the log's Anotacion method before the
-			// thread is aborted.
-			Microsoft.VisualBasic.CompilerServices.NewLateBinding.LateCall(null, typeof(solvirioSettings.log), "Anotacion", new object[] { args.ExceptionObject }, null, null, null, true);
+			// The exception is passed to the log's Anotacion method before the thread is aborted.
+			solvirioSettings.log.Anotacion(args.ExceptionObject);
 			
 			System.Threading.Thread.CurrentThread.Abort();
 		}
