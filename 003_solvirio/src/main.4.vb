@@ -84,7 +84,7 @@ Partial Public Class main
     Public Sub didFinishImport(ByVal sender As import) Implements import.importDelegate.didFinishImport
         ' In sqlMode 0 the selected computer is taken from the combo box before the interface is
         ' rebuilt.
-        If localSettings.sqlMode = 0 Then
+        If localSettings.sqlMode = localSettings.sqlModeValue.sqlServer Then
             selectedPCName = cbEquipos.SelectedItem
         End If
 
