@@ -138,7 +138,7 @@ Partial Friend Class MyApplication
             Dim licenciaCopiada As licenceInfo = localSettings.licenceInfo 'PARA QUE CARGUE EL NOMBRE DE LA EMPRESA, SI NO LO HACE, ENTONCES LA CADENA DE CONEXION LA SOBREESCRIBE
             Interaction.Shell(cfgHelperExe, AppWinStyle.MinimizedFocus)
 
-            If localSettings.fork = 0 Then
+            If localSettings.fork = localSettings.forkValue.general Then
                 Dim cfgExecFolder As String = binariosLocation + "Encrypt2.exe /install"
                 Interaction.Shell(cfgExecFolder, AppWinStyle.MinimizedFocus)
             End If
