@@ -84,7 +84,7 @@ Partial Public Class main
     Public Sub didFinishImport(ByVal sender As import) Implements import.importDelegate.didFinishImport
         ' In sqlMode 0 the selected computer is taken from the combo box before the interface is
         ' rebuilt.
-        If localSettings.sqlMode = 0 Then
+        If localSettings.sqlMode = localSettings.sqlModeValue.sqlServer Then
             selectedPCName = cbEquipos.SelectedItem
         End If
 
@@ -476,8 +476,7 @@ Public Class ficherosBrain
     ''' </summary>
     Private Function getRealFolderPathFromFolderPathWithVariables(ByVal folderPathWithVariables As String)
         Dim realFolderPath = ""
-        Dim nofile As String = folderPathWithVariables
-        For Each fold In nofile.Split("%")
+        For Each fold In folderPathWithVariables.Split("%")
             If fold = "" Then
                 Continue For
             End If

@@ -6,32 +6,22 @@ Public Enum requesterEnum
     End Enum
 Public Class ServiceDAL
 
-    Private Shared _command As DbCommand
-    Private Shared _internetDBcommand As Object
-
     Public Shared Function defaultConnection() As ServiceDAL
         Return New ServiceDAL
     End Function
     Public Shared Function getSqlCommandObject(ByVal connection As DbConnection) As DbCommand
-        Dim _command As DbCommand = New SqlClient.SqlCommand("", connection)
+        Dim command As DbCommand = New SqlClient.SqlCommand("", connection)
 
-        _command.Connection = connection
-
-        If _command.Connection.State = ConnectionState.Closed Then
-            _command.Connection.Open()
+        If command.Connection.State = ConnectionState.Closed Then
+            command.Connection.Open()
         End If
 
-        _command.CommandText = ""
-        _command.Parameters.Clear()
-
-        Return _command
+        Return command
 
     End Function
     Public Shared Function getNewSqlCommandObject(ByVal connection As DbConnection) As DbCommand
 
-        Dim command As Object = New SqlClient.SqlCommand("", connection)
-
-        Return command
+        Return New SqlClient.SqlCommand("", connection)
 
     End Function
     Public Shared Function getSqlConnection() As DbConnection
@@ -155,7 +145,6 @@ Public Class ServiceDAL
                     comando.Parameters.Clear()
                     rowCounter += 1
                 Next
-                If comando.CommandText <> "" Then comando.ExecuteNonQuery()
             Catch ex As Exception
                 log.anotacion(ex)
             End Try
@@ -168,14 +157,10 @@ Public Class ServiceDAL
 
             Dim comando As DbCommand = getNewSqlCommandObject(conn)
             comando.CommandText = "SELECT COUNT(CIFEmpresa) FROM Reports WHERE CIFEmpresa=@cif and equipo=@pc"
-            Try
-                addParameter(comando, "@cif", report.companyCIF, SqlDbType.VarChar)
-                addParameter(comando, "@pc", report.computerName, SqlDbType.VarChar)
+            addParameter(comando, "@cif", report.companyCIF, SqlDbType.VarChar)
+            addParameter(comando, "@pc", report.computerName, SqlDbType.VarChar)
 
-                rowsCounter = CInt(comando.ExecuteScalar())
-            Catch ex As Exception
-                Throw
-            End Try
+            rowsCounter = CInt(comando.ExecuteScalar())
         End Using
         Return rowsCounter > 0
     End Function
@@ -249,14 +234,10 @@ Public Class ServiceDAL
 
             Dim comando As DbCommand = getNewSqlCommandObject(conn)
             comando.CommandText = "SELECT COUNT(CIFEmpresa) FROM Requests WHERE CIFEmpresa=@cif and equipo = @pc"
-            Try
-                addParameter(comando, "@cif", CIF, SqlDbType.VarChar)
-                addParameter(comando, "@pc", equipo, SqlDbType.VarChar)
+            addParameter(comando, "@cif", CIF, SqlDbType.VarChar)
+            addParameter(comando, "@pc", equipo, SqlDbType.VarChar)
 
-                rowsCounter = CInt(comando.ExecuteScalar())
-            Catch ex As Exception
-                Throw
-            End Try
+            rowsCounter = CInt(comando.ExecuteScalar())
         End Using
         Return rowsCounter > 0
     End Function
