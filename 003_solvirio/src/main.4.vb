@@ -749,7 +749,7 @@ Public Class resumenBrain
             Dim subkey As Microsoft.Win32.RegistryKey
             ' Writing under HKLM needs administrator rights. Failures are logged and not rethrown.
             subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            subkey.CreateSubKey(campo)
+            subkey.CreateSubKey(campo).Close()
             subkey.Close()
 
             subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
@@ -763,12 +763,12 @@ Public Class resumenBrain
         Try
             Dim subkey As Microsoft.Win32.RegistryKey
             subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            subkey.CreateSubKey(campo)
+            subkey.DeleteSubKey(campo, False)
             subkey.Close()
 
             subkey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            ' DeleteValue throws when the value is absent; that is caught and logged.
-            subkey.DeleteValue(campo)
+            ' DeleteValue is told not to throw when the value is absent.
+            subkey.DeleteValue(campo, False)
             subkey.Close()
         Catch ex As Exception
             log.Anotacion(ex)

@@ -255,10 +255,10 @@ Public Class uninstallActions
         Try
 
             Dim keyByMachine As RegistryKey = Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            keyByMachine.CreateSubKey(campo)
+            keyByMachine.DeleteSubKey(campo, False)
             keyByMachine.Close()
             keyByMachine = Registry.LocalMachine.OpenSubKey(rutaRegedit, True)
-            keyByMachine.DeleteValue(campo)
+            keyByMachine.DeleteValue(campo, False)
             keyByMachine.Close()
 
 
