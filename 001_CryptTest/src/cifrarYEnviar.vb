@@ -83,7 +83,7 @@ Public Class cifrarYEnviar
                     If tbDestinatarios.Text.Contains(",") Then
                         Dim contacts = tbDestinatarios.Text.Split(","c)
                         For Each mail In contacts
-                            SnewMAPI.AddRecipientBCC(mail)
+                            SnewMAPI.AddRecipientBCC(mail.Trim())
                         Next
                     ElseIf tbDestinatarios.Text <> "" Then
                         SnewMAPI.AddRecipientTo(tbDestinatarios.Text)
@@ -99,7 +99,8 @@ Public Class cifrarYEnviar
                     If IO.File.Exists(filePath) Then IO.File.Delete(filePath)
                     Me.Close()
                 Catch ex As Exception
-
+                    MessageBox.Show(ex.Message)
+                    Me.Close()
                 End Try
 
             End If
