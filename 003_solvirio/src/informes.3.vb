@@ -84,9 +84,7 @@ Partial Public Class informes
             e.Item = applicationListViewItem
         Catch ex As Exception
             ' A failure while building an item shows its message in that row only.
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 
@@ -158,9 +156,7 @@ Partial Public Class informes
 
             e.Item = encryptionReportListViewItem
         Catch ex As Exception
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 
@@ -236,9 +232,7 @@ Partial Public Class informes
 
             e.Item = fileReportLisVewItem
         Catch ex As Exception
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 
@@ -312,9 +306,7 @@ Partial Public Class informes
 
             e.Item = internetReportListViewItem
         Catch ex As Exception
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 

@@ -93,9 +93,7 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 
@@ -135,9 +133,7 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 
@@ -185,9 +181,7 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 
@@ -254,9 +248,7 @@ Partial Public Class oldInformes
                 e.Item = lV1
             End If
         Catch ex As Exception
-            Dim lVErr As New ListViewItem
-            lVErr.Text = ex.Message
-            e.Item = lVErr
+            e.Item = New ListViewItem(ex.Message)
         End Try
     End Sub
 
