@@ -14,7 +14,8 @@ Public Class uninstallActions
         Dim currentProgramDir As String = solvirioSettings.localSettings.rutaPrograma
         Try
 
-            Dim tryingToUninstal = My.Application.CommandLineArgs.Item(0).Split("="c)(1).Replace(Chr(34), "")
+            ' Started by hand, with no installer level, it asks as the installer's full UI (level 5) does.
+            Dim tryingToUninstal = If(My.Application.CommandLineArgs.Count = 0, "5", My.Application.CommandLineArgs.Item(0).Split("="c)(1).Replace(Chr(34), ""))
             Dim tryingToUninstalInt = CInt(tryingToUninstal)
             If tryingToUninstalInt > 3 Then
                 If solvirioSettings.localSettings.connectionString <> "" Then
@@ -220,7 +221,7 @@ Public Class uninstallActions
 
         ElseIf sender.Equals(alertRequestPassword) Then
             Dim enteredPassword = textBoxes(0).Text
-            If enteredPassword = currentPassword Or enteredPassword = "ADMIN_PASSWORD_PLACEHOLDER" Then
+            If enteredPassword = currentPassword Then
                 sender.Close()
             Else
                 MessageBox.Show(My.Resources.defaults.msg2)

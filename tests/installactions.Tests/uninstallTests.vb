@@ -1,8 +1,8 @@
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Runs solviriouninstall.exe as the installer does (name="5": full UI) on a SQLite database with
-''' program password "clave", and answers its dialogs with xdotool.
+''' Runs solviriouninstall.exe as the installer does (name="5": full UI), or by hand with no argument,
+''' on a SQLite database with program password "clave", and answers its dialogs with xdotool.
 ''' </summary>
 Public Class uninstallTests
     Implements DAL.DAL.connectionDelegate
@@ -53,8 +53,8 @@ Public Class uninstallTests
     ''' window once per step (waiting first for the window named in the step, if any). Without a window
     ''' manager Mono loses the focus after a message box, so each step clicks into the form first.
     ''' </summary>
-    Private Function desinstalar(ByVal contraseña As String, ByVal ParamArray pasos As String()) As Integer
-        Dim p = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "solviriouninstall.exe") & """ name=""5""") With {.UseShellExecute = False})
+    Private Function desinstalar(ByVal argumentos As String, ByVal contraseña As String, ByVal ParamArray pasos As String()) As Integer
+        Dim p = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "solviriouninstall.exe") & """ " & argumentos) With {.UseShellExecute = False})
         xdo("search --sync --onlyvisible --name ""Desinstalar ET-Seguridad"" windowfocus --sync type --delay 50 " & contraseña)
         For Each paso In pasos
             Threading.Thread.Sleep(1000)
@@ -67,9 +67,9 @@ Public Class uninstallTests
     End Function
 
     <Fact>
-    Public Sub N1_wrongPasswordThreeTimesStopsTheUninstall()
+    Public Sub N1_startedByHandItAsksThePasswordAndThreeWrongOnesStopTheUninstall()
         ' Accept, then the message box, three times; the last message says there are no more tries.
-        Dim codigo = desinstalar("mala", "", "", "", "", "", "", "")
+        Dim codigo = desinstalar("", "mala", "", "", "", "", "", "", "")
         Assert.Equal(1, codigo)
         Assert.True(File.Exists(programa & "selvaRex.exe"))
         Assert.True(File.Exists(localSettings.rutaCarpetaConfiguracionLocal & "procesosService.txt"))
@@ -83,7 +83,7 @@ Public Class uninstallTests
         Dim ayudante = Process.Start(New ProcessStartInfo("mono", """" & programa & "selvaRex.exe"" http://localhost:8799/ " & programa & "sub") With {.UseShellExecute = False, .RedirectStandardOutput = True})
         ayudante.StandardOutput.ReadLine()
 
-        Dim codigo = desinstalar("clave", "", "Eliminar base de datos")
+        Dim codigo = desinstalar("name=""5""", "clave", "", "Eliminar base de datos")
         Assert.Equal(0, codigo)
         Assert.True(ayudante.HasExited)
         Assert.Empty(Directory.GetFileSystemEntries(programa))
