@@ -69,7 +69,13 @@ Public Class gestionarUsuariosWindowsBrain
 
         'Si el usuario no existe...
         If usuarioPrincipal Is Nothing Then
-            usuarioPrincipal = New UserPrincipal(contextoPrincipal, userName, "0Aa5E9ccae1235", True)
+            ' Each account starts with a random password of its own, which no one knows until it is
+            ' set with the change-password item.
+            Dim aleatorio(17) As Byte
+            Using generador As New Security.Cryptography.RNGCryptoServiceProvider
+                generador.GetBytes(aleatorio)
+            End Using
+            usuarioPrincipal = New UserPrincipal(contextoPrincipal, userName, Convert.ToBase64String(aleatorio) & "0Aa", True)
             usuarioPrincipal.UserCannotChangePassword = False
             usuarioPrincipal.PasswordNeverExpires = False
             ' The account must be saved before ExpirePasswordNow, which works only on a stored
