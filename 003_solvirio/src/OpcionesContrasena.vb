@@ -237,8 +237,9 @@ Public Class OpcionesContrasena
         options.intentosAntesDeBloqueo = numLockoutThreshold.Value
         options.minutosParaDesbloqueo = numLockoutTime.Value
 
-        ' Min age above max age is rejected before anything is run or stored.
-        If options.vigenciaMinimaEnDias > options.vigenciaMaximaEnDias Then
+        ' Min age above max age is rejected before anything is run or stored. A max age of 0 is
+        ' unlimited, so any min age fits under it.
+        If options.vigenciaMaximaEnDias <> 0 And options.vigenciaMinimaEnDias > options.vigenciaMaximaEnDias Then
             MessageBox.Show(My.Resources.defaults.manage_Users_msg9)
             Return
         End If

@@ -195,6 +195,11 @@ Public Class preferenciasTests
         Dim guardadas = remoteSettings.passwordAccountLocalOptions(equipo)
         Assert.Equal({8, 42, 1, 3, 10}, {guardadas.longitudMinimaContrasenaMaximo14, guardadas.vigenciaMaximaEnDias, guardadas.vigenciaMinimaEnDias, guardadas.intentosAntesDeBloqueo, guardadas.tiempoInactividadEnMinutos})
         Assert.False(f.btnAceptar.Visible)
+
+        f.numvigmax.Value = 0 ' unlimited, under which a minimum age of 1 fits
+        f.btnAceptar.PerformClick()
+        Assert.Equal(2, mensajes)
+        Assert.Equal(0, remoteSettings.passwordAccountLocalOptions(equipo).vigenciaMaximaEnDias)
     End Sub
 
 End Class
