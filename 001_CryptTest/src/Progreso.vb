@@ -250,10 +250,11 @@ Public Class Progreso
                     If closeOnEnd And filesToProcess.Count = encryptedFilesForOneFile.Count And action = cryptoAction.encrypt And Not isSendingMail Then
                         Application.Exit()
                     Else
+                        ' The form is closed on its own thread, not from this worker.
                         If action = cryptoAction.run Then
-                            Me.Close()
+                            Me.Invoke(Sub() Me.Close())
                         Else
-                            If isSendingMail Then Me.Close()
+                            If isSendingMail Then Me.Invoke(Sub() Me.Close())
                         End If
                     End If
                 Catch ex As Exception
@@ -379,7 +380,7 @@ Public Class Progreso
                         File.Delete(currentFile)
                     End If
                 Catch ex As Exception
-                    Dim errorFile As String = currentFile.Substring(0, currentFile.LastIndexOf(".cryx"))
+                    Dim errorFile As String = destinationFolder & Path.GetFileName(currentFile.Substring(0, currentFile.LastIndexOf(".cryx")))
                     'If the process fails, a partially decrypted file may be left
                     'there and will cause bad results in the future, so we remove it in case it was created.
                     If File.Exists(errorFile) Then File.Delete(errorFile)

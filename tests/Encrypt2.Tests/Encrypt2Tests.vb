@@ -85,6 +85,13 @@ Public Class Encrypt2Tests
         Assert.Equal({"Desktop.ini", "a.cryx", "etencrypt-icon.ico", Path.Combine("sub", "LEEME.cryx")},
                      Directory.GetFiles(almacen, "*", SearchOption.AllDirectories).Select(Function(a) a.Substring(almacen.Length + 1)).OrderBy(Function(a) a, StringComparer.Ordinal))
         Assert.Contains(localSettings.almacenesSeguros, Function(a) a.ruta = almacen AndAlso a.contraseña = "clave2")
+
+        ' Prepared for decrypting online, a file with no extension gets its page.
+        File.WriteAllText(Path.Combine(c, "LEEME"), "sin extensión")
+        Using crypto As New cryptoLib.Crypto
+            Assert.Empty(cerrando(Sub() crypto.EncryptFile(Path.Combine(c, "LEEME"), Path.Combine(c, "LEEME.cryx"), "clave", True), AddressOf esMensaje))
+        End Using
+        Assert.True(File.Exists(Path.Combine(c, "LEEME.html")))
     End Sub
 
     <Fact>
@@ -101,14 +108,24 @@ Public Class Encrypt2Tests
         File.Delete(Path.Combine(c, "informe.v2.docx")) : File.Delete(Path.Combine(c, "sub.d", "LEEME"))
 
         ' As its user does: the password typed into the program, OK on the message, and the program ends.
+        ' Run decrypts into the temp folder, so a failed run leaves the file beside the .cryx alone.
         For Each verbo In {"/d", "/r"}
+            File.WriteAllText(Path.Combine(c, "informe.v2"), "aparte")
             Using p = ejecutar(verbo, Path.Combine(c, "informe.v2.cryx"))
                 xdo("search --sync --onlyvisible --name ""^(Descifrar|Abrir) "" windowfocus --sync %1 sleep 1 type --delay 50 otra")
                 xdo("key Return search --sync --onlyvisible --name ^OK$ mousemove --window %1 5 5 sleep 0.5 click 1")
                 Assert.True(p.WaitForExit(20000), verbo)
             End Using
         Next
-        Assert.Equal({"informe.docx", "informe.v2.cryx"}, Directory.GetFiles(c).Select(AddressOf Path.GetFileName).OrderBy(Function(a) a, StringComparer.Ordinal))
+        Assert.Equal({"informe.docx", "informe.v2", "informe.v2.cryx"}, Directory.GetFiles(c).Select(AddressOf Path.GetFileName).OrderBy(Function(a) a, StringComparer.Ordinal))
+        Using crypto As New cryptoLib.Crypto
+            Assert.Throws(Of ArgumentException)(Function() crypto.DecryptFile(Path.Combine(c, "informe.v2.cryx"), Path.Combine(c, "informe.v2"), "otra"))
+            Assert.Equal("aparte", File.ReadAllText(Path.Combine(c, "informe.v2")))
+            ' Texts keep their accents, and an empty file has a hash.
+            Assert.Equal("año", crypto.DecryptStringFromBase64String(crypto.EncryptStringToBase64String("año", "clave"), "clave"))
+            File.WriteAllText(Path.Combine(c, "vacío"), "")
+            Assert.Equal(Convert.ToBase64String(Security.Cryptography.SHA512.Create().ComputeHash({})), crypto.HashFileToBase64String(Path.Combine(c, "vacío")))
+        End Using
 
         enHilo(Sub()
         Dim f As New pedirPwdDescifrado(c, pedirPwdDescifrado.decryptMode.decrypt)

@@ -130,7 +130,7 @@ Namespace cryptoLib
                 )
 
 
-            cs.Write(System.Text.Encoding.ASCII.GetBytes(value), 0, System.Text.Encoding.ASCII.GetBytes(value).Length)
+            cs.Write(System.Text.Encoding.UTF8.GetBytes(value), 0, System.Text.Encoding.UTF8.GetBytes(value).Length)
             cs.FlushFinalBlock()
 
             Dim enc As String = sHeader & Convert.ToBase64String(msPayload.ToArray)
@@ -201,7 +201,7 @@ Namespace cryptoLib
 
             cs.Write(System.Convert.FromBase64String(value.Substring(256)), 0, System.Convert.FromBase64String(value.Substring(256)).Length)
             cs.FlushFinalBlock()
-            ssPassword = Text.Encoding.ASCII.GetString(msPayload.ToArray)
+            ssPassword = Text.Encoding.UTF8.GetString(msPayload.ToArray)
             msPayload.Close()
             cs.Clear()
             provider.Clear()
@@ -491,7 +491,8 @@ Namespace cryptoLib
             bufferSize * 1024 - 1)
 
             Try
-                streamOut = New FileStream(outFile, FileMode.Create, FileAccess.Write, FileShare.None, _
+                ' Opened without truncating: an existing file is emptied only once the password is right.
+                streamOut = New FileStream(outFile, FileMode.OpenOrCreate, FileAccess.Write, FileShare.None, _
                                            bufferSize * 1024 - 1)
             Catch ex As Exception
                 streamIn.Close()
@@ -572,6 +573,7 @@ Namespace cryptoLib
                 End If
             End If
 
+            streamOut.SetLength(0)
             cs = New CryptoStream( _
                   streamOut, _
                   provider.CreateDecryptor(), _
@@ -948,6 +950,8 @@ Namespace cryptoLib
 
             lngLenInfile = fs.Length
             eventArgs.BytesTotalInternal = lngLenInfile
+            ' An empty file never enters the loop, so its final block is transformed here.
+            If lngLenInfile = 0 Then provider.TransformFinalBlock(byteBufferIn, 0, 0)
 
             Do Until lngBytesProcessed >= lngLenInfile
                 intBytesRead = fs.Read(byteBufferIn, 0, byteBufferIn.Length)
@@ -1351,7 +1355,8 @@ Namespace cryptoLib
                     System.IO.File.Delete(origen)
                 End If
 
-                origen = origen.Replace(".cryx", "").Replace(extensionWithDot, "")
+                origen = origen.Replace(".cryx", "")
+                If extensionWithDot <> "" Then origen = origen.Replace(extensionWithDot, "")
 
                 origen = origen & ".html"
 
